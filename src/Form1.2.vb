@@ -132,32 +132,6 @@ Partial Public Class Form1
 
 
 
-    Structure StructRobList
-        Dim SupList As Integer
-        Dim SubList As Integer
-        Dim XpixRes As Integer
-
-        Dim AckType As Integer
-
-        Dim AckText As Integer
-        Dim AckData As Integer
-
-        Dim GoodText As Integer
-        Dim GoodData As Integer
-        Dim GoodBytecount As Integer
-
-        Dim BadText As Integer
-        Dim BadData As Integer
-        Dim BadBytecount As Integer
-    End Structure
-    Structure StructHWTList
-        Dim HWTtext As Integer
-        Dim HWTInit As Integer
-    End Structure
-    Structure StructExpertList
-        Dim ExpertText As Integer
-        Dim HWTInit As Integer
-    End Structure
 
     ''' <summary>
     ''' Each of these lists has 101 entries, indices 0 to 100.

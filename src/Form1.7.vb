@@ -179,6 +179,89 @@ Partial Public Class Form1
         cbxPort.SelectedIndex = 0
     End Sub
 
+    Private Sub cbxPort_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxPort.SelectedIndexChanged
+        myform_OpenCom(PortIndex(cbxPort.SelectedIndex))
+    End Sub
+
+    ''' <summary>
+    ''' Closes the open port; port 0 only disconnects. Otherwise the port is opened and the
+    ''' controller set up; a failure leaves the form disconnected.
+    ''' </summary>
+    Private Sub myform_OpenCom(ByVal port As Integer)
+        ComPort.Close()
+        Flag_Port = False
+        Melbevik_FeatureLevel = 0
+        tbSoftware.Text = ""
+        tbHW.Text = ""
+        tbPLD.Text = ""
+        tbError.Text = ""
+        If port > 0 Then
+            If ComPort.Open(port) = Rs232.INVALID_HANDLE_VALUE Then
+                MsgBox(String.Format(strErrorOpenPort, port))
+            ElseIf Not receivesetup(True) Then
+                MsgBox(strErrorROBSetup)
+                ComPort.Close()
+            Else
+                Flag_Port = True
+            End If
+        End If
+        If Not Flag_Port Then
+            cbxPort.SelectedIndex = 0
+        End If
+        SetConfiguratorStates()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the software, hardware and PLD versions, registers Vellano and reads the HW config.
+    ''' False when the controller does not answer the setup.
+    ''' </summary>
+    Friend Function receivesetup(ByVal showerrors As Boolean) As Boolean
+        Dim buf(16) As Byte
+        Dim needed As Integer
+
+        If Not ComPort.RobSetup(strSW) Then
+            Return False
+        End If
+        tbSoftware.Text = strSW
+
+        If ComPort.RobHWVersion(buf) Then
+            strHW = String.Format("{0}.{1}", buf(0), buf(1))
+            pld_cpu = buf(2)
+            strPLD = String.Format("{0:X2}", buf(2))
+            Melbevik_FeatureLevel = buf(3)
+            If pld_cpu = &HFF And showerrors Then
+                MsgBox(strPLDVersionInvalid)
+            End If
+        Else
+            strHW = ""
+            pld_cpu = &HFF
+            strPLD = ""
+            Melbevik_FeatureLevel = 0
+            If showerrors Then
+                MsgBox(strNoHWVersion)
+            End If
+        End If
+        tbHW.Text = strHW
+        tbPLD.Text = strPLD
+
+        needed = ComPort.Vellano(VellanoVersion)
+        If showerrors Then
+            If needed = 0 Then
+                MsgBox(strNoVersionMelbevik)
+            ElseIf needed > VellanoVersion Then
+                MsgBox(strVersionVellano & VellanoVersion & vbLf & strVersionMelbevik & needed)
+            End If
+        End If
+
+        If Melbevik_FeatureLevel > 0 Then
+            If ComPort.RobGetHWCfg(buf, "") Then
+                HWAutomat = buf(0)
+                HWConfig = buf(1)
+            End If
+        End If
+        Return True
+    End Function
+
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim language_httpsetting As String
@@ -275,6 +358,171 @@ Partial Public Class Form1
             MaxAutomaten = 7
         End If
     End Sub
+
+    ''' <summary>
+    ''' Joins each compartment to its check box (cbW10 to cbW89) and clears the positions.
+    ''' </summary>
+    Private Sub InitList()
+        Dim found() As Control
+        For i As Integer = MINWAHL To MAXWAHL
+            found = Controls.Find("cbW" & i, True)
+            If found.Length > 0 Then
+                RobList(i).cb = found(0)
+            End If
+            RobList(i).xpos = 0
+            RobList(i).ypos = 0
+            RobList(i).old_xpos = 0
+            RobList(i).old_ypos = 0
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The configuration of a list that has none: the connected machine's automat and arm.
+    ''' </summary>
+    Private Sub InitConfig()
+        HgAutomat = HWAutomat
+        HgConfig = 0
+        If (HWConfig And 1) = 1 Then
+            HgConfig = &H80
+        End If
+        For i As Integer = 0 To 7
+            HgPosition(i) = 0
+            HgFachType(i) = 0
+        Next
+        HgXOffset = 0
+        HgYOffset = 0
+        HgXOffsetAusgabe = 0
+        HgYOffsetAusgabe = 0
+        HgXScale = 0
+        HgYScale = 0
+    End Sub
+
+    ''' <summary>
+    ''' Reads the texts of the error numbers from ErrorWarn.txt beside the program: a flag line,
+    ''' then "number;text" with the number in hex.
+    ''' </summary>
+    Private Sub readfile_errorwarn()
+        Dim lines() As String
+        Dim f() As String
+        Dim num As Integer
+        Try
+            lines = File.ReadAllLines(Path.Combine(Application.StartupPath, "ErrorWarn.txt"))
+        Catch ex As Exception
+            MsgBox(strErrorReadFile & " : ErrorWarn.txt")
+            Exit Sub
+        End Try
+        If lines.Length = 0 OrElse lines(0).Trim <> "ERRORWARN" Then
+            MsgBox(strErrorFormatFlagEWFile)
+            Exit Sub
+        End If
+        For i As Integer = 1 To lines.Length - 1
+            If lines(i).Trim <> "" Then
+                f = lines(i).Split(New Char() {";"c}, 2)
+                If f.Length <> 2 Then
+                    MsgBox(strErrorFormatEWFile & " : " & lines(i))
+                    Exit Sub
+                End If
+                num = hexbyte(f(0))
+                If num < 0 Then
+                    MsgBox(strErrorNotHexNumber & " : " & lines(i))
+                    Exit Sub
+                End If
+                ErrorWarnList(num) = f(1).Trim
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Reads HardwareTest.txt beside the program: a flag line, then tests
+    ''' "HWT;text;mode;cmd;16 argument bytes" and expert commands "EXP;text;frame;inp;oup", bytes in
+    ''' hex separated by blanks, inp and oup decimal (-1 for none).
+    ''' </summary>
+    Private Sub readfile_hardwaretest()
+        Dim lines() As String
+        Dim f() As String
+        Dim args() As Byte
+        Dim nhwt As Integer = 0
+        Dim nexp As Integer = 0
+        Dim inp, oup As Integer
+        Try
+            lines = File.ReadAllLines(Path.Combine(Application.StartupPath, "HardwareTest.txt"))
+        Catch ex As Exception
+            MsgBox(strErrorReadFile & " : HardwareTest.txt")
+            Exit Sub
+        End Try
+        If lines.Length = 0 OrElse lines(0).Trim <> "HARDWARETEST" Then
+            MsgBox(strErrorFormatFlagHWTFile)
+            Exit Sub
+        End If
+        For i As Integer = 1 To lines.Length - 1
+            If lines(i).Trim <> "" Then
+                f = lines(i).Split(";"c)
+                If f.Length <> 5 OrElse (f(0) <> "HWT" And f(0) <> "EXP") Then
+                    MsgBox(strErrorFormatHWTFile & " : " & lines(i))
+                    Exit Sub
+                End If
+                If f(0) = "HWT" Then
+                    ' mode and command follow the 16 argument bytes
+                    args = hexbytes(f(4) & " " & f(2) & " " & f(3))
+                    If args Is Nothing Then
+                        MsgBox(strErrorNotHexNumber & " : " & lines(i))
+                        Exit Sub
+                    End If
+                    If args.Length <> 18 OrElse args(16) < HWTMODE_Direct OrElse args(16) > HWTMODE_Autonom Then
+                        MsgBox(strErrorFormatHWTFile & " : " & lines(i))
+                        Exit Sub
+                    End If
+                    HWTList(nhwt).text = f(1)
+                    HWTList(nhwt).mode = args(16)
+                    HWTList(nhwt).cmd = args(17)
+                    ReDim Preserve args(15)
+                    HWTList(nhwt).args = args
+                    nhwt += 1
+                Else
+                    args = hexbytes(f(2))
+                    If args Is Nothing Then
+                        MsgBox(strErrorNotHexNumber & " : " & lines(i))
+                        Exit Sub
+                    End If
+                    If Not Integer.TryParse(f(3), inp) OrElse Not Integer.TryParse(f(4), oup) Then
+                        MsgBox(strErrorFormatHWTFile & " : " & lines(i))
+                        Exit Sub
+                    End If
+                    ExpertList(nexp).text = f(1)
+                    ExpertList(nexp).args = args
+                    ExpertList(nexp).inp = inp
+                    ExpertList(nexp).oup = oup
+                    nexp += 1
+                End If
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A byte in hex (one or two digits), or -1.
+    ''' </summary>
+    Private Function hexbyte(ByVal txt As String) As Integer
+        txt = txt.Trim
+        If txt.Length = 0 Or txt.Length > 2 Then
+            Return -1
+        End If
+        Return Config.hexval(txt)
+    End Function
+
+    ''' <summary>
+    ''' Bytes in hex separated by blanks, or Nothing when one is not a hex byte.
+    ''' </summary>
+    Private Function hexbytes(ByVal txt As String) As Byte()
+        Dim words() As String = txt.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        Dim result(words.Length - 1) As Byte
+        For i As Integer = 0 To words.Length - 1
+            If hexbyte(words(i)) < 0 Then
+                Return Nothing
+            End If
+            result(i) = hexbyte(words(i))
+        Next
+        Return result
+    End Function
 
     ''' <summary>
     ''' Lists only ExpertList entries that have args. ExpertIndex maps an ExpertList index to its

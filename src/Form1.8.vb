@@ -112,6 +112,25 @@ Partial Public Class Form1
 	End Sub
 	
 	''' <summary>
+	''' Unchecks every box but sel's (-1 takes all) and colours it as an unselected one.
+	''' </summary>
+	Private Sub DeselectAllCbs(ByVal sel As Integer)
+		Dim cb As System.Windows.Forms.CheckBox
+		
+		For i As Integer = MINWAHL To MAXWAHL
+			cb = RobList(i).cb
+			If i <> sel And Not cb Is Nothing Then
+				cb.Checked = False
+				If test_selectionvalid(RobList(i).xpos, RobList(i).ypos) Then
+					cb.BackColor = System.Drawing.Color.BlanchedAlmond
+				Else
+					cb.BackColor = System.Drawing.SystemColors.Control
+				End If
+			End If
+		Next
+	End Sub
+	
+	''' <summary>
 	''' Reads the configuration block and the whole position table, checking each against the
 	''' machine's two stored CRCs. Returns False on a transfer error or abort, leaving Flag_List
 	''' False.

@@ -398,6 +398,12 @@ Partial Public Class Form1
 	Const ROBTEST As Integer = 253
 	Const ROB75TEST As Integer = 254
 	Const ROB99TEST As Integer = 255
+	' Fach types (codes of the Automaten FachTypes and of Config's strFachTypes)
+	Const FT_STANDARD As Integer = 1
+	Const FT_EXTENDED_DOUBLE As Integer = 2
+	Const FT_EXTENDED_HIGHDOUBLE As Integer = 3
+	Const FT_EXTENDED_DELUXE As Integer = 4
+	Const FT_EXTENDED_DOUBLE_OBEN_LINKS As Integer = 6
 	Dim MaxAutomaten As Integer
 	' offset for XY Table entering
 	' scale and offsets are accessed with a structure

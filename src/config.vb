@@ -424,7 +424,7 @@ Public Class Config
     ''' text returns 0. Example: "1F" gives 1*16+15 = 31. Integer arithmetic is checked, so a value
     ''' above 7FFFFFFF throws OverflowException.
     ''' </summary>
-    Private Function hexval(ByVal txt As String) As Integer
+    Friend Shared Function hexval(ByVal txt As String) As Integer
         Dim Result As Integer = 0
         Dim i, c As Integer
         For i = 0 To txt.Length - 1

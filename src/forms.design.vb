@@ -368,7 +368,7 @@ Partial Public Class Form1
         Dim infoDlg As New Info
         infoDlg = New Info
         infoDlg.version = VellanoVersion
-        infoDlg.subversion = strSubVersion
+        infoDlg.subversion = VellanoSubVersion
         infoDlg.day = BuildDay
         infoDlg.month = 9
         infoDlg.year = BuildYear
@@ -377,6 +377,166 @@ Partial Public Class Form1
 
     End Sub
 
+
+    Private Sub myform_NewList()
+        DeselectAllCbs(-1)
+        SetSelection(-1, False)
+        InitConfig()
+        For i As Integer = MINWAHL To MAXWAHL
+            RobList(i).xpos = 0
+            RobList(i).ypos = 0
+        Next
+        Flag_Config = False
+        Flag_List = True
+        Flag_ListModified = True
+        FileName = ""
+        Me.Text = "Vellano"
+        DeselectAllCbs(-1)
+        SetConfiguratorStates()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the list as text: ROBLIST, the configuration line when the list has one (decimal
+    ''' values separated by ';'), then "sel;XXXX;YYYY" for every selection with hex positions.
+    ''' </summary>
+    Private Sub myform_SaveList()
+        Dim sw As System.IO.StreamWriter
+        SaveFileDialog1.Filter = "(*.txt)|*.txt|(*.*)|*.*"
+        SaveFileDialog1.InitialDirectory = getsetting("Directory")
+        SaveFileDialog1.FileName = ""
+        If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Try
+                savesetting("Directory", New System.IO.FileInfo(SaveFileDialog1.FileName).DirectoryName)
+                sw = New System.IO.StreamWriter(SaveFileDialog1.FileName)
+                sw.WriteLine("ROBLIST")
+                If Flag_Config Then
+                    sw.WriteLine(String.Join(";", New Object() {HgAutomat, HgConfig, String.Join(";", HgPosition), String.Join(";", HgFachType), _
+                        HgYOffset, HgXOffset, HgXOffsetAusgabe, HgYOffsetAusgabe, HgXScale, HgYScale}))
+                End If
+                For i As Integer = MINWAHL To MAXWAHL
+                    sw.WriteLine("{0};{1:X4};{2:X4}", i, RobList(i).xpos, RobList(i).ypos)
+                Next
+                sw.Close()
+                FileName = SaveFileDialog1.FileName
+                Me.Text = "Vellano    :    " & FileName
+            Catch ex As Exception
+                MsgBox(strErrorWriteFile)
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Loads a list written by myform_SaveList. A file that does not parse leaves the list as it
+    ''' was.
+    ''' </summary>
+    Private Sub myform_LoadList()
+        Dim lines() As String
+        Dim f() As String
+        Dim cfg(23) As Integer
+        Dim hascfg As Boolean = False
+        Dim pos(MAXWAHL, 1) As Integer
+        Dim sel As Integer
+        OpenFileDialog1.Filter = "(*.txt)|*.txt|(*.*)|*.*"
+        OpenFileDialog1.InitialDirectory = getsetting("Directory")
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog <> Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
+        Try
+            savesetting("Directory", New System.IO.FileInfo(OpenFileDialog1.FileName).DirectoryName)
+            lines = System.IO.File.ReadAllLines(OpenFileDialog1.FileName)
+        Catch ex As Exception
+            MsgBox(strErrorReadFile)
+            Exit Sub
+        End Try
+        If lines.Length = 0 OrElse lines(0) <> "ROBLIST" Then
+            MsgBox(strErrorFileFormat)
+            Exit Sub
+        End If
+        For i As Integer = 1 To lines.Length - 1
+            f = lines(i).Split(";"c)
+            If f.Length = 24 And Not hascfg Then
+                For j As Integer = 0 To 23
+                    If Not Integer.TryParse(f(j), cfg(j)) Then
+                        MsgBox(strErrorFileFormat)
+                        Exit Sub
+                    End If
+                Next
+                hascfg = True
+            ElseIf f.Length = 3 AndAlso Integer.TryParse(f(0), sel) AndAlso sel >= MINWAHL And sel <= MAXWAHL Then
+                pos(sel, 0) = Config.hexval(f(1))
+                pos(sel, 1) = Config.hexval(f(2))
+                If pos(sel, 0) < 0 Or pos(sel, 1) < 0 Or f(1) = "" Or f(2) = "" Then
+                    MsgBox(strErrorNotHexNumber)
+                    Exit Sub
+                End If
+            ElseIf lines(i) <> "" Then
+                MsgBox(strErrorFileFormat)
+                Exit Sub
+            End If
+        Next
+        DeselectAllCbs(-1)
+        SetSelection(-1, False)
+        If hascfg Then
+            HgAutomat = cfg(0)
+            HgConfig = cfg(1)
+            For i As Integer = 0 To 7
+                HgPosition(i) = cfg(2 + i)
+                HgFachType(i) = cfg(10 + i)
+            Next
+            HgYOffset = cfg(18)
+            HgXOffset = cfg(19)
+            HgXOffsetAusgabe = cfg(20)
+            HgYOffsetAusgabe = cfg(21)
+            HgXScale = cfg(22)
+            HgYScale = cfg(23)
+        Else
+            InitConfig()
+        End If
+        For i As Integer = MINWAHL To MAXWAHL
+            RobList(i).xpos = pos(i, 0)
+            RobList(i).ypos = pos(i, 1)
+            RobList(i).old_xpos = 1
+            RobList(i).old_ypos = 1
+        Next
+        Flag_Config = hascfg
+        Flag_List = True
+        Flag_ListModified = True
+        FileName = OpenFileDialog1.FileName
+        Me.Text = "Vellano    :    " & FileName
+        DeselectAllCbs(-1)
+        SetConfiguratorStates()
+    End Sub
+
+    Private Sub myform_ReceiveList()
+        If MsgBox(strQueryReceiveList, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            myform_ListJob(AddressOf receivelist)
+        End If
+    End Sub
+
+    Private Sub myform_SendList()
+        If MsgBox(strQueryTransmitList, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            myform_ListJob(AddressOf sendlist)
+        End If
+    End Sub
+
+    Private Sub myform_VerifyList()
+        myform_ListJob(AddressOf verifylist)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a transfer of the list with the form busy, as myform_Configure does.
+    ''' </summary>
+    Private Sub myform_ListJob(ByVal job As Func(Of Boolean))
+        DeselectAllCbs(-1)
+        SetSelection(-1, False)
+        Flag_Idle = False
+        SetConfiguratorStates()
+        job()
+        Flag_Idle = True
+        DeselectAllCbs(-1)
+        SetConfiguratorStates()
+    End Sub
 
     'buttons of RESET menue
     Private Sub btReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btResetXY.Click
@@ -606,7 +766,7 @@ Partial Public Class Form1
         flt.mode = 1
         flt.cp = Nothing
         flt.version = VellanoVersion
-        flt.subversion = strSubVersion
+        flt.subversion = VellanoSubVersion
         flt.EWList = ErrorWarnList
         flt.Language = Language
 
@@ -631,13 +791,34 @@ Partial Public Class Form1
         flt.mode = 2
         flt.cp = Nothing
         flt.version = VellanoVersion
-        flt.subversion = strSubVersion
+        flt.subversion = VellanoSubVersion
         flt.EWList = ErrorWarnList
         flt.Language = Language
 
 
         If flt.ShowDialog = Windows.Forms.DialogResult.OK Then
         End If
+        flt.Dispose()
+        Flag_Idle = True
+        SetConfiguratorStates()
+    End Sub
+
+    Private Sub myform_ErrorList()
+        DeselectAllCbs(-1)
+        SetSelection(-1, False)
+        Flag_Idle = False
+        SetConfiguratorStates()
+
+        Dim flt As Fehler
+        flt = New Fehler()
+        flt.mode = 0
+        flt.cp = ComPort
+        flt.version = VellanoVersion
+        flt.subversion = VellanoSubVersion
+        flt.EWList = ErrorWarnList
+        flt.Language = Language
+
+        flt.ShowDialog()
         flt.Dispose()
         Flag_Idle = True
         SetConfiguratorStates()
@@ -937,6 +1118,118 @@ Partial Public Class Form1
         myform_HardWaretest()
 
     End Sub
+    Private Sub myform_HardWaretest()
+        Dim hwt As New HardwareTest
+        hwt.HWTList = HWTList
+        hwt.cp = ComPort
+        hwt.Language = Language
+        Flag_Idle = False
+        SetConfiguratorStates()
+        hwt.ShowDialog()
+        hwt.Dispose()
+        Flag_Idle = True
+        SetConfiguratorStates()
+    End Sub
+
+    Private Sub myform_Poll()
+        Dim ans(15) As Byte
+        If ComPort.RobPoll(ans) Then
+            tbError.Text = String.Format("{0:X2}", ans(6))
+            ShowAnswer(strPoll, ans, 10)
+        End If
+    End Sub
+
+    Private Sub myform_OC()
+        Dim ans(15) As Byte
+        If ComPort.RobOC(ans) Then
+            ShowAnswer(strOverCurrent, ans, 6)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the first count bytes of an answer in hex, as btDoExpert does.
+    ''' </summary>
+    Private Sub ShowAnswer(ByVal title As String, ByVal ans() As Byte, ByVal count As Integer)
+        Dim aus As New Ausgabe
+        aus.title = title
+        aus.txt = ""
+        For i As Integer = 0 To count - 1
+            aus.txt = aus.txt & String.Format("{0:X2} ", ans(i))
+        Next
+        aus.ShowDialog()
+    End Sub
+
+    Private Sub myform_HWConfig()
+        Dim hw As New HWConfig
+        hw.Language = Language
+        hw.HWAutomat = HWAutomat
+        hw.a = HWConfig
+        hw.MaxAutomaten = MaxAutomaten
+        hw.Automaten = Automaten
+        hw.Mode = IIf(debugflag, 1, 0)
+        Flag_Idle = False
+        SetConfiguratorStates()
+        Select Case hw.ShowDialog
+            Case System.Windows.Forms.DialogResult.OK
+                If sendhwconfig(hw.a, hw.HWAutomat, False) Then
+                    MsgBox(strHWCfgWrittenResetNeeded)
+                Else
+                    MsgBox(strHWCfgNotWritten)
+                End If
+            Case System.Windows.Forms.DialogResult.Ignore
+                sendhwconfig(HWConfig, HWAutomat, True)
+        End Select
+        hw.Dispose()
+        receivesetup(False)
+        Flag_Idle = True
+        SetConfiguratorStates()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the 16-byte HW config (automat, config bits) with its "CR" marker and CRC and checks
+    ''' the CRC that the machine reports; reset asks the machine to initialise its HW config.
+    ''' </summary>
+    Private Function sendhwconfig(ByVal config As Integer, ByVal automat As Integer, ByVal reset As Boolean) As Boolean
+        Dim buf(Rs232.HWCFG_Size) As Byte
+        Dim crc As Integer = 0
+
+        If reset Then
+            Return ComPort.RobInitHWCfg(strErrorWriteHWCfg) = 0
+        End If
+        buf(0) = automat
+        buf(1) = config
+        For i As Integer = 0 To Rs232.HWCFG_Size - 1
+            crc = calccrc16(buf(i), crc)
+        Next
+        crc = crc And &HFFFF
+        If Not ComPort.RobPutHWCfg(buf, strErrorTransmitHWCfg) Then
+            Return False
+        End If
+        combuf(0) = Asc("C")
+        combuf(1) = Asc("R")
+        If Not ComPort.RobWriteEepromWord(980, combuf, strErrorWriteHWCfgCRC) Then
+            Return False
+        End If
+        combuf(0) = (crc >> 8) And &HFF
+        combuf(1) = crc And &HFF
+        If Not ComPort.RobWriteEepromWord(982, combuf, strErrorWriteHWCfgCRC) Then
+            Return False
+        End If
+        If Not ComPort.RobReadCRC(2, combuf, strErrorReadHWCfgCRC) Then
+            Return False
+        End If
+        If combuf(0) <> 1 Then
+            MsgBox(strErrorNoHWCfgCRC)
+            Return False
+        End If
+        If crc <> combuf(1) * 256 + combuf(2) Or crc <> combuf(3) * 256 + combuf(4) Then
+            Dim e As String() = New String() {strErrorHWCfgCRCWrong, vbLf, strCalculatedCRC, String.Format("{0:X4}", crc), vbLf, strMelbevikCalculatedCRC, String.Format("{0:X4}", combuf(1) * 256 + combuf(2)), vbLf, strMelbevikSavedCRC, String.Format("{0:X4}", combuf(3) * 256 + combuf(4))}
+            MsgBox(String.Concat(e))
+            Return False
+        End If
+        Return True
+    End Function
+
     Private Sub xxx()
         Dim tst As Byte()
         Dim i As Integer
