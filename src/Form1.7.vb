@@ -406,7 +406,7 @@ Partial Public Class Form1
         Dim f() As String
         Dim num As Integer
         Try
-            lines = File.ReadAllLines(Path.Combine(Application.StartupPath, "ErrorWarn.txt"))
+            lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "ErrorWarn.txt"))
         Catch ex As Exception
             MsgBox(strErrorReadFile & " : ErrorWarn.txt")
             Exit Sub
@@ -445,7 +445,7 @@ Partial Public Class Form1
         Dim nexp As Integer = 0
         Dim inp, oup As Integer
         Try
-            lines = File.ReadAllLines(Path.Combine(Application.StartupPath, "HardwareTest.txt"))
+            lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "HardwareTest.txt"))
         Catch ex As Exception
             MsgBox(strErrorReadFile & " : HardwareTest.txt")
             Exit Sub

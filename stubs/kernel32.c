@@ -15,10 +15,10 @@
 #include <stdlib.h>
 #include <string.h>
 #include <sys/socket.h>
+#include <sys/time.h>
 #include <time.h>
 #include <unistd.h>
 
-#define MAXHANDLES 1024
 #define PURGE_RXCLEAR 8
 
 /* COMMTIMEOUTS as Rs232.vb declares it */
@@ -29,8 +29,6 @@ typedef struct {
     int WriteTotalTimeoutMultiplier;
     int WriteTotalTimeoutConstant;
 } COMMTIMEOUTS;
-
-static int read_timeout[MAXHANDLES];
 
 /* "COMn" anywhere in the name (also "\\.\COMn", ANSI or UTF-16): the address of port n, or NULL */
 static const char *port_address(const void *name)
@@ -92,13 +90,9 @@ int CreateFile(const void *name, int access, int share, int security, int dispos
         fd = -1;
     }
     freeaddrinfo(res);
-    if (fd < 0 || fd >= MAXHANDLES) {
-        if (fd >= 0)
-            close(fd);
+    if (fd < 0)
         return -1;
-    }
     setsockopt(fd, IPPROTO_TCP, TCP_NODELAY, &one, sizeof one);
-    read_timeout[fd] = 0;
     return fd;
 }
 
@@ -114,27 +108,31 @@ int SetCommState(int handle, void *dcb)
     return handle >= 0;
 }
 
+/* the read timeout is kept with the socket */
 int SetCommTimeouts(int handle, const COMMTIMEOUTS *timeouts)
 {
-    if (handle < 0 || handle >= MAXHANDLES)
-        return 0;
-    read_timeout[handle] = timeouts->ReadTotalTimeoutConstant;
-    return 1;
+    struct timeval tv;
+
+    tv.tv_sec = timeouts->ReadTotalTimeoutConstant / 1000;
+    tv.tv_usec = (timeouts->ReadTotalTimeoutConstant % 1000) * 1000;
+    return setsockopt(handle, SOL_SOCKET, SO_RCVTIMEO, &tv, sizeof tv) == 0;
 }
 
 /* waits at most the read timeout for data and returns what has arrived */
 int ReadFile(int handle, void *buffer, int count, int *read, int overlapped)
 {
     struct pollfd pfd;
+    struct timeval tv;
+    socklen_t len = sizeof tv;
     ssize_t n;
 
     (void)overlapped;
     *read = 0;
-    if (handle < 0 || handle >= MAXHANDLES)
+    if (getsockopt(handle, SOL_SOCKET, SO_RCVTIMEO, &tv, &len) != 0)
         return 0;
     pfd.fd = handle;
     pfd.events = POLLIN;
-    if (poll(&pfd, 1, read_timeout[handle]) > 0) {
+    if (poll(&pfd, 1, (int)(tv.tv_sec * 1000 + tv.tv_usec / 1000)) > 0) {
         n = recv(handle, buffer, count, MSG_DONTWAIT);
         if (n > 0)
             *read = (int)n;

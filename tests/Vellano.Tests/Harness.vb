@@ -1,0 +1,195 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program as Form1.Main runs it, on a thread of its own, against the controller's
+''' stand-in (stubs/Melbevik) on a loopback port with an EEPROM image that the test prepares.
+''' Message boxes are answered (AnswerWith) and their texts kept in Messages.
+''' </summary>
+Public Class App
+    Implements IDisposable
+
+    Public Shared ReadOnly Dir As String = Path.GetDirectoryName(GetType(App).Assembly.Location)
+    Public ReadOnly Image As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".eeprom")
+    Public ReadOnly Messages As New List(Of String)
+    Public AnswerWith As DialogResult = DialogResult.OK
+    Public Form As Form1
+    Private stub As Process
+    Private uiThread As Thread
+    Private pending As IAsyncResult
+
+    ''' <summary>An image as the stand-in makes a new one: erased but for HW config and log pointer.</summary>
+    Public Shared Function FreshImage(ByVal automat As Byte, ByVal config As Byte) As Byte()
+        Dim e(2047) As Byte
+        For i As Integer = 0 To 2047
+            e(i) = &HFF
+        Next
+        For i As Integer = 464 To 479
+            e(i) = 0
+        Next
+        e(464) = automat
+        e(465) = config
+        e(960) = 4
+        e(961) = 0
+        Return e
+    End Function
+
+    Public Function ReadImage() As Byte()
+        Return File.ReadAllBytes(Image)
+    End Function
+
+    ''' <summary>Starts the stand-in (with the image written before, if any) and points COM1 at it.</summary>
+    Public Sub StartStub(Optional ByVal args As String = "")
+        Dim port As Integer = FreePort()
+        Dim psi As New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}"" {3}", Path.Combine(Dir, "Melbevik.exe"), port, Image, args))
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        stub = Process.Start(psi)
+        stub.StandardOutput.ReadLine()
+        Environment.SetEnvironmentVariable("VELLANO_COM1", "127.0.0.1:" & port)
+    End Sub
+
+    Public Shared Function FreePort() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ''' <summary>Starts the program in user mode with the given language saved.</summary>
+    Public Sub Start(Optional ByVal language As Integer = 2)
+        If language > 0 Then
+            savesetting("Language", language.ToString)
+        End If
+        TestPassWort("")
+        uiThread = New Thread(Sub()
+                                  ' the form is looked up on its own thread, once it pumps messages
+                                  AddHandler Application.Idle, AddressOf FindForm
+                                  Try
+                                      Form1.Main()
+                                  Catch ex As Exception
+                                      Messages.Add(ex.ToString)
+                                  End Try
+                                  RemoveHandler Application.Idle, AddressOf FindForm
+                              End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(30)
+        Do While Form Is Nothing
+            If DateTime.Now > deadline Or Not uiThread.IsAlive Then
+                Throw New TimeoutException("Form1 did not open " & String.Join(" | ", Messages))
+            End If
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    Private Sub FindForm(ByVal sender As Object, ByVal e As EventArgs)
+        Form = Application.OpenForms.OfType(Of Form1)().FirstOrDefault(Function(f) f.Visible)
+    End Sub
+
+    ''' <summary>Connects through the port box (COM1 is its second entry).</summary>
+    Public Sub Connect()
+        Run(Sub() Form.cbxPort.SelectedIndex = 1)
+    End Sub
+
+    Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        Return DirectCast(Form.Invoke(f), T)
+    End Function
+
+    Public Sub Ui(ByVal a As Action)
+        Form.Invoke(a)
+    End Sub
+
+    ''' <summary>Starts an action on the form's thread that may open dialogs, and returns at once.</summary>
+    Public Sub Begin(ByVal a As Action)
+        pending = Form.BeginInvoke(a)
+    End Sub
+
+    ''' <summary>Waits until the begun action has returned, answering message boxes.</summary>
+    Public Sub Finish()
+        Pump(Function() pending.IsCompleted)
+    End Sub
+
+    Public Sub Run(ByVal a As Action)
+        Begin(a)
+        Finish()
+    End Sub
+
+    ''' <summary>Waits for a visible dialog of type T, answering message boxes meanwhile.</summary>
+    Public Function Dialog(Of T As Form)() As T
+        Dim d As T = Nothing
+        Pump(Function()
+                 d = Ui(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible))
+                 Return d IsNot Nothing
+             End Function)
+        Return d
+    End Function
+
+    ''' <summary>Waits for a visible dialog whose type is named name (the framework's own dialogs).</summary>
+    Public Function Dialog(ByVal name As String) As Form
+        Dim d As Form = Nothing
+        Pump(Function()
+                 d = Ui(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible And f.GetType().Name = name))
+                 Return d IsNot Nothing
+             End Function)
+        Return d
+    End Function
+
+    ''' <summary>Answers a file dialog with a path, as a person types it and presses Open or Save.</summary>
+    Public Sub AnswerFile(ByVal fd As FileDialog, ByVal fileName As String)
+        Dialog("DialogForm")
+        Ui(Sub()
+               Dim t As Type = GetType(FileDialog)
+               CType(t.GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fd), ComboBox).Text = fileName
+               CType(t.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fd), Button).PerformClick()
+           End Sub)
+    End Sub
+
+    Private Sub Pump(ByVal done As Func(Of Boolean))
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
+        Do Until done()
+            Ui(Sub()
+                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                       If f.Visible And f.GetType().Name = "MessageBoxForm" Then
+                           Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                           f.DialogResult = AnswerWith
+                       End If
+                   Next
+               End Sub)
+            If DateTime.Now > deadline Then
+                Throw New TimeoutException("still waiting; messages: " & String.Join(" | ", Messages))
+            End If
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Raises a control's Click as a click of the user does (a check box toggles first).</summary>
+    Public Shared Sub Click(ByVal c As Control)
+        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Closes the program's window and ends the stand-in.</summary>
+    Public Sub Close()
+        If Form IsNot Nothing Then
+            Run(Sub() Form.Close())
+            uiThread.Join(10000)
+            Form = Nothing
+        End If
+        If stub IsNot Nothing AndAlso Not stub.HasExited Then
+            stub.Kill()
+            stub.WaitForExit()
+        End If
+        stub = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Close()
+        File.Delete(Image)
+    End Sub
+End Class
