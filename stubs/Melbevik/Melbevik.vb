@@ -314,7 +314,7 @@ Module Melbevik
             Next
             testLine(16) = Sum(testLine, 16)
             Send(testLine)
-            testDue = DateTime.Now.AddMilliseconds(500)
+            testDue = DateTime.Now.AddMilliseconds(2000)
         Else
             lastCmd = cmd
             lastArg = arg

@@ -90,7 +90,9 @@ Public Class App
     End Sub
 
     Private Sub FindForm(ByVal sender As Object, ByVal e As EventArgs)
-        Form = Application.OpenForms.OfType(Of Form1)().FirstOrDefault(Function(f) f.Visible)
+        If Form Is Nothing Then
+            Form = Application.OpenForms.OfType(Of Form1)().FirstOrDefault(Function(f) f.Visible)
+        End If
     End Sub
 
     ''' <summary>Connects through the port box (COM1 is its second entry).</summary>
@@ -116,9 +118,23 @@ Public Class App
         Pump(Function() pending.IsCompleted)
     End Sub
 
+    ''' <summary>Starts an action on the form's thread without waiting (a click inside a dialog).</summary>
+    Public Function Press(ByVal a As Action) As IAsyncResult
+        Return Form.BeginInvoke(a)
+    End Function
+
+    Public Sub Wait(ByVal r As IAsyncResult)
+        Pump(Function() r.IsCompleted)
+    End Sub
+
+    ''' <summary>Waits until a condition on the form's thread holds, answering message boxes.</summary>
+    Public Sub Await(ByVal condition As Func(Of Boolean))
+        Pump(Function() Ui(condition))
+    End Sub
+
+    ''' <summary>Runs an action on the form's thread, answering message boxes until it returns.</summary>
     Public Sub Run(ByVal a As Action)
-        Begin(a)
-        Finish()
+        Wait(Press(a))
     End Sub
 
     ''' <summary>Waits for a visible dialog of type T, answering message boxes meanwhile.</summary>
@@ -147,13 +163,86 @@ Public Class App
         Ui(Sub()
                Dim t As Type = GetType(FileDialog)
                CType(t.GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fd), ComboBox).Text = fileName
-               CType(t.GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fd), Button).PerformClick()
+           End Sub)
+        Press(Sub() CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fd), Button).PerformClick())
+    End Sub
+
+    ''' <summary>Goes to a mode through the Mode dialog, as a person types the password.</summary>
+    Public Sub SetMode(ByVal password As String)
+        Begin(Sub() Form.miMode.PerformClick())
+        Dim d As Modus = Dialog(Of Modus)()
+        Ui(Sub()
+               d.TextBox1.Text = password
+               d.Button2.PerformClick()
+           End Sub)
+        Finish()
+    End Sub
+
+    ''' <summary>Opens the form's context menu on a control, as a right click does.</summary>
+    Public Sub Popup(ByVal source As Control)
+        Ui(Sub()
+               GetType(ContextMenu).GetField("src_control", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Form.ContextMenu1, source)
+               GetType(ContextMenu).GetMethod("OnPopup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form.ContextMenu1, New Object() {EventArgs.Empty})
            End Sub)
     End Sub
 
+    Public Function MenuTexts() As List(Of String)
+        Return Ui(Function() Form.ContextMenu1.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text).ToList())
+    End Function
+
+    ''' <summary>Starts the context menu's entry (by index), which may open dialogs.</summary>
+    Public Sub BeginMenu(ByVal index As Integer)
+        Begin(Sub() Form.ContextMenu1.MenuItems(index).PerformClick())
+    End Sub
+
+    ''' <summary>Configures the list: machine (index in the list), unit (1 millimetres), and shelves
+    ''' as pairs of position index and type index.</summary>
+    Public Sub Configure(ByVal automat As Integer, ByVal unit As Integer, ByVal ParamArray shelves() As Integer)
+        Begin(Sub() Form.miConfigure.PerformClick())
+        Dim d As Config = Dialog(Of Config)()
+        Ui(Sub()
+               d.cbxAutomat.Focus()
+               d.cbxAutomat.SelectedIndex = automat
+               d.cbxUnit.Focus()
+               d.cbxUnit.SelectedIndex = unit
+               Dim ebenen() As ComboBox = {d.cbxEbene1, d.cbxEbene2, d.cbxEbene3, d.cbxEbene4, d.cbxEbene5, d.cbxEbene6, d.cbxEbene7, d.cbxEbene8}
+               Dim typen() As ComboBox = {d.cbxTyp1, d.cbxTyp2, d.cbxTyp3, d.cbxTyp4, d.cbxTyp5, d.cbxTyp6, d.cbxTyp7, d.cbxTyp8}
+               For i As Integer = 0 To shelves.Length \ 2 - 1
+                   ebenen(i).SelectedIndex = shelves(2 * i)
+                   typen(i).SelectedIndex = shelves(2 * i + 1)
+               Next
+               d.btOK.PerformClick()
+           End Sub)
+        Finish()
+    End Sub
+
+    ''' <summary>The positions of the list, selection 10 to 99.</summary>
+    Public Function List() As Integer(,)
+        Return Ui(Function()
+                      Dim l(99, 1) As Integer
+                      For i As Integer = 10 To 99
+                          l(i, 0) = Form.RobList(i).xpos
+                          l(i, 1) = Form.RobList(i).ypos
+                      Next
+                      Return l
+                  End Function)
+    End Function
+
+    ''' <summary>A position as the stand-in holds it in its image.</summary>
+    Public Shared Function Held(ByVal image() As Byte, ByVal sel As Integer) As Integer()
+        Dim a As Integer = (sel - 10) * 4
+        Return New Integer() {image(a) * 256 + image(a + 1), image(a + 2) * 256 + image(a + 3)}
+    End Function
+
     Private Sub Pump(ByVal done As Func(Of Boolean))
         Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
-        Do Until done()
+        Do
+            If Not uiThread.IsAlive Then
+                Throw New InvalidOperationException("the program ended: " & String.Join(" | ", Messages))
+            End If
+            If done() Then
+                Exit Do
+            End If
             Ui(Sub()
                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                        If f.Visible And f.GetType().Name = "MessageBoxForm" Then
@@ -176,8 +265,8 @@ Public Class App
 
     ''' <summary>Closes the program's window and ends the stand-in.</summary>
     Public Sub Close()
-        If Form IsNot Nothing Then
-            Run(Sub() Form.Close())
+        If Form IsNot Nothing AndAlso uiThread.IsAlive AndAlso Form.IsHandleCreated Then
+            Press(Sub() Form.Close())
             uiThread.Join(10000)
             Form = Nothing
         End If
