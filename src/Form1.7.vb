@@ -402,17 +402,10 @@ Partial Public Class Form1
     ''' then "number;text" with the number in hex.
     ''' </summary>
     Private Sub readfile_errorwarn()
-        Dim lines() As String
+        Dim lines() As String = readdatafile("ErrorWarn.txt", "ERRORWARN", strErrorFormatFlagEWFile)
         Dim f() As String
         Dim num As Integer
-        Try
-            lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "ErrorWarn.txt"))
-        Catch ex As Exception
-            MsgBox(strErrorReadFile & " : ErrorWarn.txt")
-            Exit Sub
-        End Try
-        If lines.Length = 0 OrElse lines(0).Trim <> "ERRORWARN" Then
-            MsgBox(strErrorFormatFlagEWFile)
+        If lines Is Nothing Then
             Exit Sub
         End If
         For i As Integer = 1 To lines.Length - 1
@@ -438,20 +431,13 @@ Partial Public Class Form1
     ''' hex separated by blanks, inp and oup decimal (-1 for none).
     ''' </summary>
     Private Sub readfile_hardwaretest()
-        Dim lines() As String
+        Dim lines() As String = readdatafile("HardwareTest.txt", "HARDWARETEST", strErrorFormatFlagHWTFile)
         Dim f() As String
         Dim args() As Byte
         Dim nhwt As Integer = 0
         Dim nexp As Integer = 0
         Dim inp, oup As Integer
-        Try
-            lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "HardwareTest.txt"))
-        Catch ex As Exception
-            MsgBox(strErrorReadFile & " : HardwareTest.txt")
-            Exit Sub
-        End Try
-        If lines.Length = 0 OrElse lines(0).Trim <> "HARDWARETEST" Then
-            MsgBox(strErrorFormatFlagHWTFile)
+        If lines Is Nothing Then
             Exit Sub
         End If
         For i As Integer = 1 To lines.Length - 1
@@ -497,6 +483,25 @@ Partial Public Class Form1
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' The lines of a data file beside the program, or Nothing (with its message) when it cannot be
+    ''' read or its first line is not the flag word.
+    ''' </summary>
+    Private Function readdatafile(ByVal name As String, ByVal flag As String, ByVal strErrorFlag As String) As String()
+        Dim lines() As String
+        Try
+            lines = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), name))
+        Catch ex As Exception
+            MsgBox(strErrorReadFile & " : " & name)
+            Return Nothing
+        End Try
+        If lines.Length = 0 OrElse lines(0).Trim <> flag Then
+            MsgBox(strErrorFlag)
+            Return Nothing
+        End If
+        Return lines
+    End Function
 
     ''' <summary>
     ''' A byte in hex (one or two digits), or -1.

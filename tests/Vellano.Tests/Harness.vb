@@ -95,6 +95,16 @@ Public Class App
         End If
     End Sub
 
+    ''' <summary>Starts the stand-in (with a prepared image, if any) and the program, and connects.</summary>
+    Public Sub StartConnected(Optional ByVal args As String = "", Optional ByVal prepared As Byte() = Nothing)
+        If prepared IsNot Nothing Then
+            File.WriteAllBytes(Image, prepared)
+        End If
+        StartStub(args)
+        Start()
+        Connect()
+    End Sub
+
     ''' <summary>Connects through the port box (COM1 is its second entry).</summary>
     Public Sub Connect()
         Run(Sub() Form.cbxPort.SelectedIndex = 1)

@@ -25,9 +25,7 @@ Public Class JobTests
     <Fact>
     Public Sub ConnectShowsVersionsAndDisconnects()
         Using app As New App
-            app.StartStub("sw=TESTSOFTWARE hw=3.7 pld=2A level=3")
-            app.Start()
-            app.Connect()
+            app.StartConnected("sw=TESTSOFTWARE hw=3.7 pld=2A level=3")
             Assert.Empty(app.Messages)
             Assert.Equal("TESTSOFTWARE", app.Ui(Function() app.Form.tbSoftware.Text.Trim))
             Assert.Equal("3.7", app.Ui(Function() app.Form.tbHW.Text))
@@ -153,9 +151,7 @@ Public Class JobTests
     <Fact>
     Public Sub EditPositionsOfflineAndOnline()
         Using app As New App
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected()
             app.Run(Sub() app.Form.miNew.PerformClick())
             app.Configure(1, 0, 1, 1, 2, 1)
             app.Run(Sub() app.Form.miTransmit.PerformClick())
@@ -194,9 +190,7 @@ Public Class JobTests
     <InlineData(2)>
     Public Sub TransmitThenReceive(ByVal level As Integer)
         Using app As New App
-            app.StartStub("level=" & level)
-            app.Start()
-            app.Connect()
+            app.StartConnected("level=" & level)
             app.Run(Sub() app.Form.miNew.PerformClick())
             app.Configure(1, 0, 1, 1, 3, 2)
             Dim sent As Integer(,) = app.List()
@@ -213,9 +207,7 @@ Public Class JobTests
     <Fact>
     Public Sub VerifyCountsDifferences()
         Using app As New App
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected()
             app.Run(Sub() app.Form.miNew.PerformClick())
             app.Configure(1, 0, 1, 1)
             app.Run(Sub() app.Form.miTransmit.PerformClick())
@@ -241,10 +233,7 @@ Public Class JobTests
             ' newest entry at &H404: error 01, selection 17; before it 20 (overcurrent)
             img(&H404) = &H1 : img(&H405) = &H17 : img(&H402) = &H20 : img(&H403) = 0
             img(960) = 4 : img(961) = 4
-            IO.File.WriteAllBytes(app.Image, img)
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected("", img)
             app.Begin(Sub() app.Form.miErrorList.PerformClick())
             Dim d As Fehler = app.Dialog(Of Fehler)()
             app.Run(Sub() d.btReadErrorWarn.PerformClick())
@@ -322,9 +311,7 @@ Public Class JobTests
     <Fact>
     Public Sub TestButtonsAndGotoReachTheMachine()
         Using app As New App
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected()
             app.SetMode("melbevik")
             app.Run(Sub() app.Form.btPendelRight.PerformClick())
             app.Begin(Sub() app.Form.btPoll.PerformClick())
@@ -349,9 +336,7 @@ Public Class JobTests
     <Fact>
     Public Sub AdjustStepsArriveInConfig()
         Using app As New App
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected()
             app.Run(Sub() app.Form.miNew.PerformClick())
             app.Configure(1, 0, 1, 1)
             app.Run(Sub() app.Form.miTransmit.PerformClick())
@@ -424,10 +409,7 @@ Public Class JobTests
             Dim img As Byte() = App.FreshImage(1, 0)
             img(&H400) = &H20
             img(&H401) = &H3
-            IO.File.WriteAllBytes(app.Image, img)
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected("", img)
             app.SetMode("melbevik")
             app.Begin(Sub() app.Form.btPoll.PerformClick())
             Dim a As Ausgabe = app.Dialog(Of Ausgabe)()
@@ -451,10 +433,7 @@ Public Class JobTests
         Using app As New App
             Dim img As Byte() = App.FreshImage(1, 0)
             img(0) = 0 : img(1) = 100 : img(2) = 0 : img(3) = 100
-            IO.File.WriteAllBytes(app.Image, img)
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected("", img)
             app.SetMode("vellanodebug")
             app.Begin(Sub() app.Form.btHWT.PerformClick())
             Dim d As HardwareTest = app.Dialog(Of HardwareTest)()
@@ -505,10 +484,7 @@ Public Class JobTests
         Using app As New App
             Dim img As Byte() = App.FreshImage(1, 0)
             img(&H314) = &H5A
-            IO.File.WriteAllBytes(app.Image, img)
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected("", img)
             app.SetMode("melbevik")
             app.Ui(Sub() app.Form.cbxExpert.SelectedIndex = 1)
             app.Begin(Sub() app.Form.btDoExpert.PerformClick())
@@ -527,9 +503,7 @@ Public Class JobTests
     <Fact>
     Public Sub HWConfigWriteAndReset()
         Using app As New App
-            app.StartStub("automat=1 config=1")
-            app.Start()
-            app.Connect()
+            app.StartConnected("automat=1 config=1")
             app.SetMode("vellanodebug")
             app.Begin(Sub() app.Form.btHWCfg.PerformClick())
             Dim d As HWConfig = app.Dialog(Of HWConfig)()
@@ -554,9 +528,7 @@ Public Class JobTests
     <Fact>
     Public Sub SoftwareUpdateBootsAndDisconnects()
         Using app As New App
-            app.StartStub()
-            app.Start()
-            app.Connect()
+            app.StartConnected()
             app.Run(Sub() app.Form.miSoftwareUpdate.PerformClick())
             Assert.Equal(2, app.Messages.Count)
             Assert.StartsWith("The Melbevik is now ready", app.Messages(1))
