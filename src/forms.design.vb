@@ -379,7 +379,6 @@ Partial Public Class Form1
 
 
     Private Sub myform_NewList()
-        DeselectAllCbs(-1)
         SetSelection(-1, False)
         InitConfig()
         For i As Integer = MINWAHL To MAXWAHL
@@ -475,7 +474,6 @@ Partial Public Class Form1
                 Exit Sub
             End If
         Next
-        DeselectAllCbs(-1)
         SetSelection(-1, False)
         If hascfg Then
             HgAutomat = cfg(0)
