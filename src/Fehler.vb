@@ -149,6 +149,14 @@ Partial Public Class Fehler
                 End If
             End If
         Catch err As Exception
+            ' A failed read ends as a finished one does, and is reported.
+            pstate.Dispose()
+            rtbFehler.Enabled = True
+            btReadErrorWarn.Enabled = True
+            btEraseErrorWarn.Enabled = True
+            btSaveErrorWarn.Enabled = True
+            btOK.Enabled = True
+            MsgBox(strErrorReceive)
         End Try
     End Sub
 
@@ -278,8 +286,8 @@ Partial Public Class Fehler
                 ' The trailer lines are written after the log body, in either format.
                 sw.WriteLine("ROBERRORWARN")
                 sw.WriteLine("#SW:{0}#HW:{1}#PLD:{2}", strSW, strHW, strPLD)
-                ' For example version 123 with subversion "b" gives "#VELLANO:1.23b".
-                sw.WriteLine("#VELLANO:{0}.{1}{2}", version \ 100, version Mod 100, subversion)
+                ' For example version 123 with subversion "b" gives "#VELLANO:1.23b", and 105 gives "1.05".
+                sw.WriteLine("#VELLANO:{0}.{1:00}{2}", version \ 100, version Mod 100, subversion)
                 sw.Close()
                 fstr.Close()
                 SaveFileDialog1.Reset()
@@ -318,6 +326,7 @@ Partial Public Class Fehler
                 OpenFileDialog1.Reset()
             End If
         Catch ex As Exception
+            If Not fstr Is Nothing Then fstr.Close()
             MsgBox(strErrorSave)
         End Try
     End Sub

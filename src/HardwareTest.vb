@@ -137,9 +137,9 @@ Public Class HardwareTest
                         For i = 0 To 7
                             buf(0) = HWTList(i4HWTIndex).args(i * 2)
                             buf(1) = HWTList(i4HWTIndex).args(i * 2 + 1)
-                            cp.RobWriteEepromWord(CShort(iAddress + i * 2), buf, strErrorWriteEeprom)
+                            If Not cp.RobWriteEepromWord(CShort(iAddress + i * 2), buf, strErrorWriteEeprom) Then Exit For
                         Next
-                        MsgBox(Me.strHWTAutonomWritten)
+                        If i = 8 Then MsgBox(Me.strHWTAutonomWritten)
                         btStart.Enabled = True
                 End Select
             End If
@@ -195,7 +195,7 @@ Public Class HardwareTest
                 s = s & String.Format(" {0:X2}", buf1(i))
             Next
             s = s & String.Format("  {0:X2}{1:X2}{2:X2}{3:X2}", buf1(12), buf1(13), buf1(14), buf1(15))
-            ColorHWT(buf(1), col)
+            ColorHWT(buf1(1), col)
             rtbResult.SelectionColor = col
             rtbResult.Text = s
         End If
@@ -251,7 +251,7 @@ Public Class HardwareTest
     End Sub
 
     Private Sub cbxHWT_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxHWT.SelectedIndexChanged
-        If cbxHWT.SelectedIndex > -1 Then
+        If cbxHWT.SelectedIndex > -1 And Not TraceFlag And Not HWTPCFlag Then
             btStart.Enabled = True
         End If
     End Sub
@@ -361,8 +361,8 @@ Public Class HardwareTest
         HWTPCFlag = True
         setstates()
         ' Runs a vend for every selection from 10 to 99, twice over. Selections reported out of
-        ' order or temporarily out of order are retried until they return 0, -3 or -4. dovend does
-        ' not check HWTPCFlag, so Stop takes effect only after the current vend returns.
+        ' order or temporarily out of order are retried until they return 0, -3 or -4. Stop also
+        ' ends the current vend in dovend.
         For i = 1 To 2
             For j = 10 To 99
                 Do
@@ -396,7 +396,7 @@ Public Class HardwareTest
     ''' State machine for one vend: poll, move to the selection, poll until sflags is 4, move 254,
     ''' poll until sflags is 4, move 0, then poll until sflags is 1. Returns 0 on success, -3 for an
     ''' invalid selection, -4 for an empty one, and -1 or -2 when vflags bit 7 or bit 5 is seen,
-    ''' with eflags in err.
+    ''' with eflags in err. Stop (HWTPCFlag cleared) ends it at once.
     ''' </summary>
     Function dovend(ByVal selection As Byte, ByRef err As Byte) As Integer
         Dim newstate, ret As Integer
@@ -423,6 +423,8 @@ Public Class HardwareTest
                 Exit Do
             ElseIf result <> -1 Then
                 ret = result
+                Exit Do
+            ElseIf HWTPCFlag = False Then
                 Exit Do
             End If
             Select Case curstate

@@ -244,7 +244,8 @@ Public Class Rs232
         Try
             ' The "\\.\COM" form also opens ports above COM9. Share mode 0 requests exclusive
             ' access. Flags 0 give non-overlapped I/O, so ReadFile and WriteFile block until done
-            ' or timed out.
+            ' or timed out. A port still open is closed first, so its handle does not block this one.
+            Close()
             hCOMM = CreateFile("\\.\COM" + port.ToString, GENERIC_READ Or GENERIC_WRITE, 0, 0, OPEN_EXISTING, 0, 0)
             If hCOMM <> INVALID_HANDLE_VALUE Then
                 Dim a As Integer

@@ -562,7 +562,7 @@ Public Class Config
         For i = 0 To 7
             ' mytest is True when a type 1 to 3 sits above height 99; in mode 1 that shelf's type
             ' is reset to 0.
-            If mytest(HgPosition(i), HgConfig, HgFachType(i)) Then
+            If mytest(HgPosition(i), HgConfig And &H1, HgFachType(i)) Then
                 Result = Result Or CFG_ERROR_POSITIONTYPE
                 If (mode = 1) Then
                     HgFachType(i) = 0
@@ -688,7 +688,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene1.Text.Trim, cbxEbene1.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(0)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(0)) Then
             e.Cancel = True
         Else ' ok
             ' Setting SelectedIndex raises SelectedIndexChanged, which writes HgPosition(0).
@@ -704,7 +704,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene2.Text.Trim, cbxEbene2.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(1)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(1)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene2.SelectedIndex Then cbxEbene2.SelectedIndex = Result
@@ -719,7 +719,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene3.Text.Trim, cbxEbene3.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(2)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(2)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene3.SelectedIndex Then cbxEbene3.SelectedIndex = Result
@@ -734,7 +734,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene4.Text.Trim, cbxEbene4.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(3)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(3)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene4.SelectedIndex Then cbxEbene4.SelectedIndex = Result
@@ -749,7 +749,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene5.Text.Trim, cbxEbene5.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(4)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(4)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene5.SelectedIndex Then cbxEbene5.SelectedIndex = Result
@@ -764,7 +764,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene6.Text.Trim, cbxEbene6.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(5)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(5)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene6.SelectedIndex Then cbxEbene6.SelectedIndex = Result
@@ -779,7 +779,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene7.Text.Trim, cbxEbene7.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(6)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(6)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene7.SelectedIndex Then cbxEbene7.SelectedIndex = Result
@@ -794,7 +794,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene8.Text.Trim, cbxEbene8.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig, HgFachType(7)) Then
+        ElseIf mytest(Result, HgConfig And &H1, HgFachType(7)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene8.SelectedIndex Then cbxEbene8.SelectedIndex = Result
@@ -1056,7 +1056,7 @@ Public Class Config
         End If
     End Sub
 
-    Private Sub cbxTyp1_Validating_ori(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cbxTyp1.Validating
+    Private Sub cbxTyp1_Validating_ori(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         Dim Result As Integer = typ_validate(cbxTyp1.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True

@@ -217,7 +217,7 @@ Partial Public Class Form1
             For i = 0 To 7
                 ' Positions past MAXWAHL are zeroed for the shelf types tested here, so those
                 ' shelves produce only 0,0 slots.
-                If position(i) > MAXWAHL And (HgFachType(i) = FT_STANDARD Or HgFachType(i) = FT_EXTENDED_DOUBLE Or HgFachType(i) = FT_EXTENDED_DOUBLE) Then
+                If position(i) > MAXWAHL And (HgFachType(i) = FT_STANDARD Or HgFachType(i) = FT_EXTENDED_DOUBLE Or HgFachType(i) = FT_EXTENDED_HIGHDOUBLE) Then
                     position(i) = 0
                 End If
             Next
@@ -334,6 +334,7 @@ Partial Public Class Form1
             End If
 
         End If
+        cf.Dispose()
         ' Idle state is restored on both OK and Cancel.
         Flag_Idle = True
         SetConfiguratorStates()
@@ -370,7 +371,7 @@ Partial Public Class Form1
         infoDlg.version = VellanoVersion
         infoDlg.subversion = VellanoSubVersion
         infoDlg.day = BuildDay
-        infoDlg.month = 9
+        infoDlg.month = BuildMonth
         infoDlg.year = BuildYear
 
         infoDlg.ShowDialog()
@@ -620,6 +621,7 @@ Partial Public Class Form1
             ADJHgYOffset = ao.YOffset
             myform_Configure(1)
         End If
+        ao.Dispose()
 
     End Sub
 
@@ -645,6 +647,7 @@ Partial Public Class Form1
             ADJHgYScale = ao.YOffset
             myform_Configure(3)
         End If
+        ao.Dispose()
 
     End Sub
 
@@ -1092,6 +1095,7 @@ Partial Public Class Form1
             ADJHgYOffsetAusgabe = ao.YOffset
             myform_Configure(2)
         End If
+        ao.Dispose()
 
     End Sub
 

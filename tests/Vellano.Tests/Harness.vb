@@ -280,6 +280,11 @@ Public Class App
             uiThread.Join(10000)
             Form = Nothing
         End If
+        StopStub()
+    End Sub
+
+    ''' <summary>Ends the stand-in, as a controller that stops answering.</summary>
+    Public Sub StopStub()
         If stub IsNot Nothing AndAlso Not stub.HasExited Then
             stub.Kill()
             stub.WaitForExit()

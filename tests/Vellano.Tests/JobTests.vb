@@ -473,6 +473,15 @@ Public Class JobTests
             Assert.DoesNotContain("Selection : 10 invalid", text)
             Assert.Contains("Selection : 11 invalid", text)
             Assert.Contains("HwtStop", text)
+
+            ' a controller that stops answering during a vend: Stop still ends the run
+            vending = app.Press(Sub() d.btStartPCVend.PerformClick())
+            app.Await(Function() d.rtbResult.Text.Contains("Selection : 10"))
+            app.StopStub()
+            app.Await(Function() d.rtbResult.Text.Contains(" error"))
+            app.Run(Sub() d.btStopPCVend.PerformClick())
+            app.Wait(vending)
+            Assert.EndsWith("HwtStop" & vbLf, app.Ui(Function() d.rtbResult.Text))
             app.Ui(Sub() d.btOK.PerformClick())
             app.Finish()
             Assert.Equal({"HWTAutonom saved." & vbLf & "Restart Melbevik."}, app.Messages)
