@@ -299,7 +299,7 @@ Partial Public Class Fehler
 
     Private Sub btLoadErrorWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btLoadErrorWarn.Click
         Dim finfo As System.IO.FileInfo
-        Dim fstr As System.IO.FileStream
+        Dim fstr As System.IO.FileStream = Nothing
         Dim sr As System.IO.StreamReader
         Try
             OpenFileDialog1.Filter = "(*.txt)|*.txt|(*.rtf)|*.rtf|(*.*)|*.*"
