@@ -64,14 +64,14 @@ Public Class AdjustOffsets
 		' Scale mode sends the same command and selection as offset mode. Output mode sends &H9D
 		' with 0.
 		If Mode = ADJUSTXY_OFFSETS Then
-			cp.RobDebug(&H9C, Selection)
-			adj_cmd = &H9C
+			cp.RobDebug(Rs232.ROB_CMD_AdJustXY, Selection)
+			adj_cmd = Rs232.ROB_CMD_AdJustXY
 		ElseIf Mode = ADJUSTXY_SCALE Then
-			cp.RobDebug(&H9C, Selection)
-			adj_cmd = &H9C
+			cp.RobDebug(Rs232.ROB_CMD_AdJustXY, Selection)
+			adj_cmd = Rs232.ROB_CMD_AdJustXY
 		Else
-			cp.RobDebug(&H9D, 0)
-			adj_cmd = &H9D
+			cp.RobDebug(Rs232.ROB_CMD_AdJustXYOutput, 0)
+			adj_cmd = Rs232.ROB_CMD_AdJustXYOutput
 		End If
 
 	End Sub

@@ -70,7 +70,7 @@ Partial Public Class Form1
         ' mode picks which adjusted values from an adjust dialog are put into the dialog: 1 uses
         ' the XY offsets, 2 the output offsets, 3 the scales, and 0 none. They replace the stored
         ' values only if the user confirms with OK.
-        If mode = 1 Then
+        If mode = MODE_ADJXY Then
             cf.HgXOffset = ADJHgXOffset
             cf.HgYOffset = ADJHgYOffset
             cf.HgXScale = HgXScale
@@ -78,7 +78,7 @@ Partial Public Class Form1
             cf.HgXOffsetAusgabe = HgXOffsetAusgabe
             cf.HgYOffsetAusgabe = HgYOffsetAusgabe
 
-        ElseIf mode = 2 Then
+        ElseIf mode = MODE_ADJXYOUTPUT Then
             cf.HgXOffset = HgXOffset
             cf.HgYOffset = HgYOffset
             cf.HgXScale = HgXScale
@@ -86,7 +86,7 @@ Partial Public Class Form1
             cf.HgXOffsetAusgabe = ADJHgXOffsetAusgabe
             cf.HgYOffsetAusgabe = ADJHgYOffsetAusgabe
 
-        ElseIf mode = 3 Then
+        ElseIf mode = MODE_ADJXYSCALE Then
             cf.HgXOffset = HgXOffset
             cf.HgYOffset = HgYOffset
             ' AdjustXYScale hands the dialog the negated scales, so they are negated back here.
@@ -95,7 +95,7 @@ Partial Public Class Form1
             cf.HgXOffsetAusgabe = HgXOffsetAusgabe
             cf.HgYOffsetAusgabe = HgYOffsetAusgabe
 
-        ElseIf mode = 0 Then
+        ElseIf mode = MODE_NORMAL Then
             cf.HgXOffset = HgXOffset
             cf.HgYOffset = HgYOffset
             cf.HgXScale = HgXScale
@@ -114,8 +114,8 @@ Partial Public Class Form1
         cf.DELTAX = DELTAX
         cf.DELTAY = DELTAY
         ' The same CORRX/CORRY values go to every AdjustOffsets dialog. Keep them in step.
-        cf.CORRX = 67
-        cf.CORRY = 83
+        cf.CORRX = CORRX
+        cf.CORRY = CORRY
 
         ' Nothing is copied back on Cancel. The stored values and RobList stay unchanged in that
         ' case.
@@ -226,7 +226,7 @@ Partial Public Class Form1
 
             ' Bit 7 of HgConfig adds 5 to the Y offset term used for every slot.
             If (HgConfig And 128) = 128 Then
-                yoffset_newarm = 5
+                yoffset_newarm = NEWARM_OFFSETY
             Else
                 yoffset_newarm = 0
             End If
@@ -297,7 +297,7 @@ Partial Public Class Form1
                         ' The offset is multiplied by 1.6667 and rounded. For example, 10 gives
                         ' (166670 + 5000) \ 10000 = 17. The configured Y offset is then
                         ' subtracted.
-                        ypos += ((((OFFSETY + yoffset_newarm) * 16667) + 5000) \ 10000) - yoffset
+                        ypos += ((((OFFSETY + yoffset_newarm) * MY_StepsPerMM_S32) + 5000) \ 10000) - yoffset
 
                         temp64 = CULng(temp) * ix \ 10000000
 
@@ -495,8 +495,8 @@ Partial Public Class Form1
         For i As Integer = MINWAHL To MAXWAHL
             RobList(i).xpos = pos(i, 0)
             RobList(i).ypos = pos(i, 1)
-            RobList(i).old_xpos = 1
-            RobList(i).old_ypos = 1
+            RobList(i).old_xpos = DUMMY_XP
+            RobList(i).old_ypos = DUMMY_YP
         Next
         Flag_Config = hascfg
         Flag_List = True
@@ -539,32 +539,32 @@ Partial Public Class Form1
 
     'buttons of RESET menue
     Private Sub btReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btResetXY.Click
-        ComPort.RobDebug(128, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_ResetXY, 0)
     End Sub
     'buttons of KIPPEN menue
     Private Sub btPendelLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPendelLeft.Click
-        ComPort.RobDebug(1, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_Pendel, Rs232.Pendel_Left)
     End Sub
 
     Private Sub btPendelRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPendelRight.Click
-        ComPort.RobDebug(1, 1)
+        ComPort.RobDebug(Rs232.ROB_CMD_Pendel, Rs232.Pendel_Right)
     End Sub
 
     Private Sub btShutterClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btShutterClose.Click
-        ComPort.RobDebug(7, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_Shutter, Rs232.Shutter_Close)
 
     End Sub
     Private Sub btRondelClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRondelClose.Click
-        ComPort.RobDebug(6, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_Rondel, Rs232.Rondel_Close)
     End Sub
     Private Sub btRondelOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRondelOpen.Click
-        ComPort.RobDebug(6, 1)
+        ComPort.RobDebug(Rs232.ROB_CMD_Rondel, Rs232.Rondel_Open)
     End Sub
     Private Sub btKippenBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btKippenBack.Click
-        ComPort.RobDebug(2, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_Kippen, Rs232.Kippen_Back)
     End Sub
     Private Sub btShutterOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btShutterOpen.Click
-        ComPort.RobDebug(7, 1)
+        ComPort.RobDebug(Rs232.ROB_CMD_Shutter, Rs232.Shutter_Open)
 
     End Sub
 
@@ -593,7 +593,7 @@ Partial Public Class Form1
 
     Private Sub btGotoSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGotoSelection.Click
         ' CByte throws outside 0-255, so selection must be a valid slot here.
-        ComPort.RobDebug(130, CByte(selection))
+        ComPort.RobDebug(Rs232.ROB_CMD_GotoSelection, CByte(selection))
 
     End Sub
 
@@ -611,15 +611,15 @@ Partial Public Class Form1
 
         ao.DELTAX = DELTAX
         ao.DELTAY = DELTAY
-        ao.CORRX = 67
-        ao.CORRY = 83
+        ao.CORRX = CORRX
+        ao.CORRY = CORRY
 
         If ao.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ' Results go only to the ADJ variables. They take effect only if the configure dialog
             ' that follows is confirmed.
             ADJHgXOffset = ao.XOffset
             ADJHgYOffset = ao.YOffset
-            myform_Configure(1)
+            myform_Configure(MODE_ADJXY)
         End If
         ao.Dispose()
 
@@ -633,19 +633,19 @@ Partial Public Class Form1
         ao.cp = ComPort
         ao.Mode = AdjustOffsets.ADJUSTXY_SCALE
         ao.Selection = CByte(selection)
-        ' The scales are passed negated. myform_Configure(3) negates the result back.
+        ' The scales are passed negated. myform_Configure(MODE_ADJXYSCALE) negates the result back.
         ao.XOffset = -HgXScale
         ao.YOffset = -HgYScale
 
         ao.DELTAX = DELTAX
         ao.DELTAY = DELTAY
-        ao.CORRX = 67
-        ao.CORRY = 83
+        ao.CORRX = CORRX
+        ao.CORRY = CORRY
 
         If ao.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ADJHgXScale = ao.XOffset
             ADJHgYScale = ao.YOffset
-            myform_Configure(3)
+            myform_Configure(MODE_ADJXYSCALE)
         End If
         ao.Dispose()
 
@@ -677,7 +677,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub miConfigure_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miConfigure.Click
-        myform_Configure(0)
+        myform_Configure(MODE_NORMAL)
     End Sub
 
     Private Sub miSoftwareUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSoftwareUpdate.Click
@@ -722,7 +722,7 @@ Partial Public Class Form1
         ElseIf e.Button Is tbbErrorList Then
             myform_ErrorList()
         ElseIf e.Button Is tbbConfigure Then
-            myform_Configure(0)
+            myform_Configure(MODE_NORMAL)
         ElseIf e.Button Is tbbSoftwareUpdate Then
             myform_SoftwareUpdate()
         ElseIf e.Button Is tbbInfo Then
@@ -1040,38 +1040,38 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btKippenFront_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btKippenFront.Click
-        ComPort.RobDebug(2, 1)
+        ComPort.RobDebug(Rs232.ROB_CMD_Kippen, Rs232.Kippen_Front)
 
     End Sub
 
     Private Sub btLightOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLightOff.Click
-        ComPort.RobDebug(133, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_Light, 0)
 
     End Sub
 
     Private Sub btLightOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLightOn.Click
-        ComPort.RobDebug(133, 3)
+        ComPort.RobDebug(Rs232.ROB_CMD_Light, 3)
 
 
     End Sub
 
     Private Sub btMXleft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btMXleft.Click
-        ComPort.RobDebug(144, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_MoveMX, 0)
 
     End Sub
 
     Private Sub btMXright_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btMXright.Click
-        ComPort.RobDebug(144, 2)
+        ComPort.RobDebug(Rs232.ROB_CMD_MoveMX, 2)
 
     End Sub
 
     Private Sub btProduktHolen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btProduktHolen.Click
-        ComPort.RobDebug(3, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_Holen, 0)
 
     End Sub
 
     Private Sub btGotoVorausgabeDX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGotoVorausgabeDX.Click
-        ComPort.RobDebug(131, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_GotoVorausgabeDX, 0)
 
     End Sub
 
@@ -1087,30 +1087,30 @@ Partial Public Class Form1
 
         ao.DELTAX = DELTAX
         ao.DELTAY = DELTAY
-        ao.CORRX = 67
-        ao.CORRY = 83
+        ao.CORRX = CORRX
+        ao.CORRY = CORRY
 
         If ao.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ADJHgXOffsetAusgabe = ao.XOffset
             ADJHgYOffsetAusgabe = ao.YOffset
-            myform_Configure(2)
+            myform_Configure(MODE_ADJXYOUTPUT)
         End If
         ao.Dispose()
 
     End Sub
 
     Private Sub btAusgabe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGotoAusgabe.Click
-        ComPort.RobDebug(135, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_GotoAusgabe, 0)
 
     End Sub
 
     Private Sub btMYdown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btMYdown.Click
-        ComPort.RobDebug(145, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_MoveMY, 0)
 
     End Sub
 
     Private Sub btMYup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btMYup.Click
-        ComPort.RobDebug(145, 2)
+        ComPort.RobDebug(Rs232.ROB_CMD_MoveMY, 2)
 
 
     End Sub
@@ -1294,12 +1294,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub btReibrolle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReibrolle.Click
-        ComPort.RobDebug(143, 0)
+        ComPort.RobDebug(Rs232.ROB_CMD_TestReibrolle, 0)
 
     End Sub
 
     Private Sub btKippen_reverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btKippenReverse.Click
-        ComPort.RobDebug(2, 2)
+        ComPort.RobDebug(Rs232.ROB_CMD_Kippen, Rs232.Kippen_Back_Reverse)
 
     End Sub
 

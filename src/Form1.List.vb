@@ -58,8 +58,8 @@ Partial Public Class Form1
 			y = RobList(sel).old_ypos
 			
 			If Not test_selectionvalid(x, y) Then
-				x = 1
-				y = 1
+				x = DUMMY_XP
+				y = DUMMY_YP
 			End If
 			
 			RobList(sel).xpos = x
@@ -164,10 +164,10 @@ Partial Public Class Form1
 		' Feature level 3 and up use a 60-byte block read in two 30-byte halves. Older machines
 		' send 32 bytes, and the CRC covers exactly quiet bytes.
 		If Melbevik_FeatureLevel < 3 Then
-			quiet = 32
+			quiet = Rs232.CFG_Size
 			ok = ComPort.RobGetCfg(data, quiet, strErrorReceiveConfig)
 		Else
-			quiet = 60
+			quiet = Rs232.CFG_Size_FeatureLevel3
 			ok = ComPort.RobGetExtCfg(dataempty, 0, strErrorReceiveConfig)
 			If ok Then
 				For i = 0 To 29
@@ -217,7 +217,7 @@ Partial Public Class Form1
 					value = value - 256
 				End If
 				
-				If value < -83 Or value > CORRY Then
+				If value < -CORRY Or value > CORRY Then
 					value = 0
 					MsgBox(strErrorYOffset)
 				End If
@@ -229,7 +229,7 @@ Partial Public Class Form1
 					value = value - 256
 				End If
 				
-				If value < -67 Or value > CORRX Then
+				If value < -CORRX Or value > CORRX Then
 					value = 0
 					MsgBox(strErrorXOffset)
 				End If
@@ -241,7 +241,7 @@ Partial Public Class Form1
 					value = value - 256
 				End If
 				
-				If value < -67 Or value > CORRX Then
+				If value < -CORRX Or value > CORRX Then
 					value = 0
 					MsgBox(strErrorXOffsetAusgabe)
 				End If
@@ -254,7 +254,7 @@ Partial Public Class Form1
 					value = value - 256
 				End If
 				
-				If value < -83 Or value > CORRY Then
+				If value < -CORRY Or value > CORRY Then
 					value = 0
 					MsgBox(strErrorYOffsetAusgabe)
 				End If
@@ -268,7 +268,7 @@ Partial Public Class Form1
 						value = value - 256
 					End If
 					
-					If value < -67 Or value > CORRX Then
+					If value < -CORRX Or value > CORRX Then
 						value = 0
 						MsgBox(strErrorXScale)
 					End If
@@ -280,7 +280,7 @@ Partial Public Class Form1
 						value = value - 256
 					End If
 					
-					If value < -83 Or value > CORRY Then
+					If value < -CORRY Or value > CORRY Then
 						value = 0
 						MsgBox(strErrorYScale)
 					End If
@@ -360,8 +360,8 @@ Partial Public Class Form1
 				RobList(i).ypos = wahlvalue(1)
 				' A fresh list has no saved position, so Enable_Wahl would fall back to 1, 1
 				' unless the slot is disabled first.
-				RobList(i).old_xpos = 1
-				RobList(i).old_ypos = 1
+				RobList(i).old_xpos = DUMMY_XP
+				RobList(i).old_ypos = DUMMY_YP
 				' Each slot adds four bytes to the CRC: x high, x low, y high, y low, in slot
 				' order from MINWAHL to MAXWAHL.
 				crc = calccrc16(CByte(RobList(i).xpos >> 8 And 255), crc)
@@ -423,9 +423,9 @@ Partial Public Class Form1
 		System.Windows.Forms.Application.DoEvents()
 		
 		If Melbevik_FeatureLevel < 3 Then
-			quiet = 32
+			quiet = Rs232.CFG_Size
 		Else
-			quiet = 60
+			quiet = Rs232.CFG_Size_FeatureLevel3
 		End If
 		
 		If Flag_Config Then
@@ -671,9 +671,9 @@ Partial Public Class Form1
 		dataold(32) = HgXScale And 255
 		dataold(33) = HgYScale And 255
 		If Melbevik_FeatureLevel < 3 Then
-			quiet = 32
+			quiet = Rs232.CFG_Size
 		Else
-			quiet = 60
+			quiet = Rs232.CFG_Size_FeatureLevel3
 		End If
 		delta = 0
 		If Melbevik_FeatureLevel < 3 Then

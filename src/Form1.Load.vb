@@ -80,13 +80,13 @@ Partial Public Class Form1
     ''' </summary>
     Protected Sub GotoFach_OnClick(ByVal sender As Object, ByVal e As System.EventArgs)
         If obj_bt IsNot Nothing Then
-            ComPort.RobDebug(130, CByte(selection))
+            ComPort.RobDebug(Rs232.ROB_CMD_GotoSelection, CByte(selection))
         End If
     End Sub
 
     Protected Sub GotoFachProduct_OnClick(ByVal sender As Object, ByVal e As System.EventArgs)
         If obj_bt IsNot Nothing Then
-            ComPort.RobDebug(158, CByte(selection))
+            ComPort.RobDebug(Rs232.ROB_CMD_GotoSelectionProduct, CByte(selection))
         End If
     End Sub
 
@@ -104,7 +104,7 @@ Partial Public Class Form1
 
     Protected Sub GotoVorausgabeDX_OnClick(ByVal sender As Object, ByVal e As System.EventArgs)
         If obj_bt IsNot Nothing Then
-            ComPort.RobDebug(131, 0)
+            ComPort.RobDebug(Rs232.ROB_CMD_GotoVorausgabeDX, 0)
         End If
     End Sub
 
@@ -317,22 +317,22 @@ Partial Public Class Form1
     Private Sub InitAutomaten()
         ' Automat 0 MELBEVIK
         Automaten(0).Name = "Melbevik75"
-        Automaten(0).HgAutomat = 0
+        Automaten(0).HgAutomat = ROB75
         Automaten(0).FachTypes = New Byte() {0, 1, 2}
         Automaten(0).MaxHg = MAXWAHL
         ' Automat 1 MELBEVIK 99
         Automaten(1).Name = "Melbevik99"
-        Automaten(1).HgAutomat = 1
+        Automaten(1).HgAutomat = ROB99
         Automaten(1).FachTypes = New Byte() {0, 1, 3, 2}
         Automaten(1).MaxHg = MAXWAHL
         ' Automat 2 COMBIMAT
         Automaten(2).Name = "Combimat75"
-        Automaten(2).HgAutomat = 2
+        Automaten(2).HgAutomat = COM75
         Automaten(2).FachTypes = New Byte() {0, 1, 2, 4}
         Automaten(2).MaxHg = 101
         ' Automat 3 COMBIMAT 99
         Automaten(3).Name = "Combimat99"
-        Automaten(3).HgAutomat = 3
+        Automaten(3).HgAutomat = COM99
         Automaten(3).FachTypes = New Byte() {0, 1, 3, 2, 4, 6}
         Automaten(3).MaxHg = 101
         ' Automat 4 ROBTEST

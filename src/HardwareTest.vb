@@ -58,7 +58,7 @@ Public Class HardwareTest
         For i = 0 To HWTList.Length - 1
             ' Entries with mode 0 are not offered in the list, so every mapped entry has a nonzero
             ' mode.
-            If Me.HWTList(i).mode <> 0 Then
+            If Me.HWTList(i).mode <> Form1.HWTMODE_None Then
                 cbxHWT.Items.Add(HWTList(i).text)
                 HWTIndex(j) = CShort(i)
                 j = j + 1
@@ -114,8 +114,8 @@ Public Class HardwareTest
             If i4HWTIndex > -1 Then
                 rtbResult.Text = ""
                 Select Case HWTList(i4HWTIndex).mode
-                    Case 0
-                    Case 1
+                    Case Form1.HWTMODE_None
+                    Case Form1.HWTMODE_Direct
                         cp.RobDebugArgs(HWTList(i4HWTIndex).args)
                         cp.RobDebug(HWTList(i4HWTIndex).cmd, HWTList(i4HWTIndex).args(4))
                         ' Mode 1 and mode 2 tests start the trace at once when the trace buttons
@@ -124,14 +124,14 @@ Public Class HardwareTest
                             TraceFlag = True
                             ShowHWTDebug()
                         End If
-                    Case 2
+                    Case Form1.HWTMODE_Execute
                         cp.RobDebugArgs(HWTList(i4HWTIndex).args)
                         cp.RobDebug(HWTList(i4HWTIndex).cmd, HWTList(i4HWTIndex).args(4))
                         If [Global].Melbevik_FeatureLevel > 0 Or [Global].debugflag = True Then
                             TraceFlag = True
                             ShowHWTDebug()
                         End If
-                    Case 3
+                    Case Form1.HWTMODE_Autonom
                         btStart.Enabled = False
                         ' args must hold at least 16 bytes for this mode.
                         For i = 0 To 7
@@ -262,7 +262,7 @@ Public Class HardwareTest
 
     Private Sub btTrace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTrace.Click
         If cp Is Nothing = False Then
-            cp.PurgeBuffer(8)
+            cp.PurgeBuffer(Rs232.PURGE_RXCLEAR)
             rtbResult.Text = ""
             TraceFlag = True
             ShowHWTDebug()

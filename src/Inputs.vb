@@ -263,7 +263,7 @@ Public Class Inputs
             ' Stopping during the poll makes the 20 ms interval count from the end of each
             ' RobDebug call, so polls are always at least that far apart.
             Timer2.Stop()
-            n = cp.RobDebug(0, InputSelect)
+            n = cp.RobDebug(Rs232.ROB_CMD_Inputs, InputSelect)
             Display(n)
             Timer2.Start()
         End If

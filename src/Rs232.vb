@@ -637,7 +637,7 @@ Public Class Rs232
         Dim bl As Integer
         Dim rc As Boolean = False
         Dim endcode As Boolean = False
-        Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, 3}
+        Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_POLL}
 
         endcode = False
         WriteMaster(b, True)
@@ -744,9 +744,9 @@ Public Class Rs232
     ''' RobDebug reads no reply for these commands, so RobWaitForIdle supplies the pacing.
     ''' </summary>
     Public Sub RobReset()
-        RobDebug(ROB_CMD_Shutter, 0)
+        RobDebug(ROB_CMD_Shutter, Shutter_Close)
         RobWaitForIdle()
-        RobDebug(ROB_CMD_Rondel, 0)
+        RobDebug(ROB_CMD_Rondel, Rondel_Close)
         RobWaitForIdle()
         RobDebug(ROB_CMD_ResetXY, 0)
     End Sub
@@ -820,7 +820,7 @@ Public Class Rs232
         b(0) = MDBADR_ROBL
         b(1) = MDBADR_ROBH
         b(2) = MDBCMD_PUTHWCFG
-        For i = 0 To 15
+        For i = 0 To HWCFG_Size - 1
             b(3 + i) = buf(i)
         Next
         retry = 0
@@ -861,9 +861,7 @@ Public Class Rs232
 
     Public Function RobGetHWCfg(ByRef buf As Byte(), ByVal strError As String) As Boolean
         Dim cp As Byte = 0
-        ' ROB_CMD_InitEWPoHWCfg is 242, the same value as MDBCMD_GETHWCFG (&HF2), so this sends
-        ' the get-hardware-config command.
-        Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, ROB_CMD_InitEWPoHWCfg}
+        Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_GETHWCFG}
         Dim bl As Integer
         Dim rc As Boolean = False
 
