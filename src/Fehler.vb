@@ -61,8 +61,8 @@ Partial Public Class Fehler
         Dim label As String
         Dim color As System.Drawing.Color
         Dim pstate As ProgressState
-        Dim par, txt, ewword As Integer
-        Dim cmd As String
+        Dim ewnum, ewsel, ewword As Integer
+        Dim rowformat As String
 
         c = &HDBBD
         pstate = New ProgressState
@@ -97,10 +97,10 @@ Partial Public Class Fehler
                             rtbFehler.AppendText(String.Format(" ADR : ERR PAR : TEXT{0}", vbLf))
                             ' The debug format also shows the address as argument 0; the other
                             ' format skips that argument, which String.Format allows.
-                            cmd = "{0:x4} :  {1:X2}  {2:X2} : {3}{4}"
+                            rowformat = "{0:x4} :  {1:X2}  {2:X2} : {3}{4}"
                         Else
                             rtbFehler.AppendText(String.Format("ERR PAR : TEXT{0}", vbLf))
-                            cmd = " {1:X2}  {2:X2} : {3}{4}"
+                            rowformat = " {1:X2}  {2:X2} : {3}{4}"
                         End If
                         For i = 0 To 511
                             ' Lets the progress dialog handle its abort button while the loop
@@ -122,11 +122,11 @@ Partial Public Class Fehler
                                 ' Byte 2 is the error number and byte 3 the selector. For example
                                 ' 0x12 and 0x00 give ewword 0x1200, printed as " 12  00".
                                 ewword = recbuf(2) * 256 + recbuf(3)
-                                par = recbuf(2)
-                                txt = recbuf(3)
-                                ColorErrorWarn(par, txt, label, color)
+                                ewnum = recbuf(2)
+                                ewsel = recbuf(3)
+                                ColorErrorWarn(ewnum, ewsel, label, color)
                                 rtbFehler.SelectionColor = color
-                                rtbFehler.AppendText(String.Format(cmd, adr, ewword \ 256, ewword And &HFF, label, vbLf))
+                                rtbFehler.AppendText(String.Format(rowformat, adr, ewword \ 256, ewword And &HFF, label, vbLf))
                             Else
                                 ' Stops at the first failed read and keeps the rows already shown.
                                 Exit For
@@ -164,7 +164,7 @@ Partial Public Class Fehler
     ''' Lists the whole catalogue 0 to 255 with selector 0, so entry 255 appears in green.
     ''' </summary>
     Private Sub ShowErrorWarn()
-        Dim par, txt As Integer
+        Dim ewnum, ewsel As Integer
         Dim label As String
         Dim color As System.Drawing.Color
         Dim i As Integer
@@ -174,11 +174,11 @@ Partial Public Class Fehler
         rtbFehler.SelectionColor = Color.BlueViolet
         rtbFehler.AppendText(String.Format("ERR : TEXT{0}", vbLf))
         For i = 0 To 255
-            par = i
-            txt = 0
-            ColorErrorWarn(par, txt, label, color)
+            ewnum = i
+            ewsel = 0
+            ColorErrorWarn(ewnum, ewsel, label, color)
             rtbFehler.SelectionColor = color
-            rtbFehler.AppendText(String.Format(" {0:X2} : {1}{2}", par, label, vbLf))
+            rtbFehler.AppendText(String.Format(" {0:X2} : {1}{2}", ewnum, label, vbLf))
         Next
     End Sub
 

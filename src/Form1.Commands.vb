@@ -41,7 +41,7 @@ Partial Public Class Form1
         Dim temp64 As ULong
         Dim position(7) As Integer
         Dim i, x, ix, iy As Integer
-        Dim scheitercnt As Boolean = False
+        Dim xposoutofrange As Boolean = False
         Dim xoffset, yoffset As Short
 
         HasChanged = False
@@ -308,11 +308,11 @@ Partial Public Class Form1
                         ' each marked slot shows which limit it crossed.
                         If xpos < 0 Then
                             xpos = &HDF06
-                            scheitercnt = True
+                            xposoutofrange = True
                         End If
                         If xpos > &H7FFF Then
                             xpos = &HDF07
-                            scheitercnt = True
+                            xposoutofrange = True
                         End If
                     End If
 
@@ -323,7 +323,7 @@ Partial Public Class Form1
 
             ' RobList has already been rewritten at this point. On failure only the list flags are
             ' withheld, and the one message text covers both out-of-range cases.
-            If scheitercnt Then
+            If xposoutofrange Then
                 MsgBox("XPos < 0")
 
             Else
@@ -992,7 +992,7 @@ Partial Public Class Form1
             Dim column As Integer
             Dim line As Integer
             Dim x As Integer
-            Dim y As Integer
+            Dim xpos As Integer
             ' This rounds down to the first slot of the selected row. The loop then covers its ten
             ' slots.
             column = selection \ MINWAHL
@@ -1000,19 +1000,18 @@ Partial Public Class Form1
             For line = 0 To 9
                 x = column + line
                 If (Not cbSetExisting.Checked) Or (test_selectionvalid(RobList(x).xpos, RobList(x).ypos)) Then
-                    ' Despite its name, y holds the slot's existing X here, and it is sent back
-                    ' unchanged.
-                    y = RobList(x).xpos
+                    ' The slot's existing X is sent back unchanged.
+                    xpos = RobList(x).xpos
                     If CbOnline.Checked Then
                         'send it
-                        ok = ComPort.RobLearn(x, y, ActuellYpos, strErrorLearn)
+                        ok = ComPort.RobLearn(x, xpos, ActuellYpos, strErrorLearn)
                     End If
                     If ok Then
                         RobList(x).ypos = ActuellYpos
                         If Not CbOnline.Checked Then Flag_ListModified = True
                         If selection = x Then
                             'copy defaults into textfields
-                            tbXpos.Text = String.Format("{0:X4}", y)
+                            tbXpos.Text = String.Format("{0:X4}", xpos)
                             tbYpos.Text = String.Format("{0:X4}", ActuellYpos)
                         End If
                     Else
@@ -1165,7 +1164,7 @@ Partial Public Class Form1
         Dim hw As New HWConfig
         hw.Language = Language
         hw.HWAutomat = HWAutomat
-        hw.a = HWConfig
+        hw.HWCfg = HWConfig
         hw.MaxAutomaten = MaxAutomaten
         hw.Automaten = Automaten
         hw.Mode = IIf(debugflag, 1, 0)
@@ -1173,7 +1172,7 @@ Partial Public Class Form1
         SetConfiguratorStates()
         Select Case hw.ShowDialog
             Case System.Windows.Forms.DialogResult.OK
-                If sendhwconfig(hw.a, hw.HWAutomat, False) Then
+                If sendhwconfig(hw.HWCfg, hw.HWAutomat, False) Then
                     MsgBox(strHWCfgWrittenResetNeeded)
                 Else
                     MsgBox(strHWCfgNotWritten)
@@ -1232,7 +1231,7 @@ Partial Public Class Form1
         Return True
     End Function
 
-    Private Sub xxx()
+    Private Sub hwconfig_stresstest()
         Dim tst As Byte()
         Dim i As Integer
 
@@ -1252,14 +1251,13 @@ Partial Public Class Form1
         If ok Then
             i = 0
             Do
-                ' "0 = 1" evaluates to False and "0 = 0" to True. The loop runs 101 times,
-                ' alternating the two calls.
-                okx = sendhwconfig(HWConfig, HWAutomat, 0 = 1)
+                ' The loop runs 101 times, alternating a write and a reset.
+                okx = sendhwconfig(HWConfig, HWAutomat, False)
                 If Not okx Then
                     MsgBox("Error write ")
                     Exit Do
                 End If
-                okx = sendhwconfig(HWConfig, HWAutomat, 0 = 0)
+                okx = sendhwconfig(HWConfig, HWAutomat, True)
                 If Not okx Then
                     MsgBox("Error reset ")
                     Exit Do

@@ -140,9 +140,9 @@ Partial Public Class Form1
 		Dim ok As Boolean
 		Dim wahlvalue(1) As Integer
 		Dim data(60) As Byte
-		Dim counter, quiet As Integer
+		Dim counter, cfgsize As Integer
 		Dim value As Integer
-		Dim dataempty(30) As Byte
+		Dim datatemp(30) As Byte
 		Dim automat, s As Integer
 		Dim x2 As Integer
 		
@@ -162,21 +162,21 @@ Partial Public Class Form1
 		
 		
 		' Feature level 3 and up use a 60-byte block read in two 30-byte halves. Older machines
-		' send 32 bytes, and the CRC covers exactly quiet bytes.
+		' send 32 bytes, and the CRC covers exactly cfgsize bytes.
 		If Melbevik_FeatureLevel < 3 Then
-			quiet = Rs232.CFG_Size
-			ok = ComPort.RobGetCfg(data, quiet, strErrorReceiveConfig)
+			cfgsize = Rs232.CFG_Size
+			ok = ComPort.RobGetCfg(data, cfgsize, strErrorReceiveConfig)
 		Else
-			quiet = Rs232.CFG_Size_FeatureLevel3
-			ok = ComPort.RobGetExtCfg(dataempty, 0, strErrorReceiveConfig)
+			cfgsize = Rs232.CFG_Size_FeatureLevel3
+			ok = ComPort.RobGetExtCfg(datatemp, 0, strErrorReceiveConfig)
 			If ok Then
 				For i = 0 To 29
-					data(i) = dataempty(i)
+					data(i) = datatemp(i)
 				Next 
-				ok = ComPort.RobGetExtCfg(dataempty, 1, strErrorReceiveConfig)
+				ok = ComPort.RobGetExtCfg(datatemp, 1, strErrorReceiveConfig)
 				If ok Then
 					For i = 0 To 29
-						data(30 + i) = dataempty(i)
+						data(30 + i) = datatemp(i)
 					Next 
 				End If
 			End If
@@ -314,7 +314,7 @@ Partial Public Class Form1
 					
 					' The CRC runs over the raw received bytes, including any unused tail.
 					crc = 0
-					For s = 0 To quiet - 1
+					For s = 0 To cfgsize - 1
 						crc = calccrc16(data(s), crc)
 					Next 
 					crc = crc And 65535
@@ -409,9 +409,9 @@ Partial Public Class Form1
 	Private Function sendlist() As Boolean
 		Dim i, j2, crc, value As Integer
 		Dim ok As Integer
-		Dim counter, quiet As Integer
-		Dim xeputil(16) As Byte
-		Dim bufferempty(30) As Byte
+		Dim counter, cfgsize As Integer
+		Dim crcbuf(16) As Byte
+		Dim datatemp(30) As Byte
 		Dim data(60) As Byte
 		Dim myProgress As ProgressState
 		
@@ -423,17 +423,17 @@ Partial Public Class Form1
 		System.Windows.Forms.Application.DoEvents()
 		
 		If Melbevik_FeatureLevel < 3 Then
-			quiet = Rs232.CFG_Size
+			cfgsize = Rs232.CFG_Size
 		Else
-			quiet = Rs232.CFG_Size_FeatureLevel3
+			cfgsize = Rs232.CFG_Size_FeatureLevel3
 		End If
 		
 		If Flag_Config Then
-			For i = 0 To quiet - 1
+			For i = 0 To cfgsize - 1
 				data(i) = 0
 			Next 
 			' Same layout that receivelist parses. Bytes past the last field stay 0 so the CRC
-			' over all quiet bytes is reproducible.
+			' over all cfgsize bytes is reproducible.
 			data(counter) = 82
 			counter = counter + 1
 			data(counter) = 67
@@ -472,7 +472,7 @@ Partial Public Class Form1
 			counter = counter + 1
 			
 		Else
-			For i = 0 To quiet - 1
+			For i = 0 To cfgsize - 1
 				' Without a valid configuration the block is sent as all 255.
 				data(i) = 255
 			Next 
@@ -481,17 +481,17 @@ Partial Public Class Form1
 		If Melbevik_FeatureLevel < 3 Then
 			' Here ok is a status code where 0 means accepted. 128 and 144 are reported as wrong
 			' machine and invalid configuration below.
-			ok = ComPort.RobPutCfg(data, quiet)
+			ok = ComPort.RobPutCfg(data, cfgsize)
 		Else
 			For i = 0 To 29
-				bufferempty(i) = data(i)
+				datatemp(i) = data(i)
 			Next 
-			ok = ComPort.RobPutExtCfg(bufferempty, 0, 0)
+			ok = ComPort.RobPutExtCfg(datatemp, 0, 0)
 			If ok = 0 Then
 				For i = 0 To 29
-					bufferempty(i) = data(i + 30)
+					datatemp(i) = data(i + 30)
 				Next 
-				ok = ComPort.RobPutExtCfg(bufferempty, 1, 1)
+				ok = ComPort.RobPutExtCfg(datatemp, 1, 1)
 			End If
 		End If
 		
@@ -499,33 +499,33 @@ Partial Public Class Form1
 			myProgress.ProgressBar1.Increment(1)
 			
 			crc = 0
-			For i = 0 To quiet - 1
+			For i = 0 To cfgsize - 1
 				crc = calccrc16(data(i), crc)
 			Next 
 			crc = crc And 65535
-			xeputil(0) = 67
-			xeputil(1) = 82
+			crcbuf(0) = 67
+			crcbuf(1) = 82
 			' The marker bytes 67, 82 are written before the CRC word. Later If ok tests treat any
 			' nonzero result as success.
-			ok = ComPort.RobWriteEepromWord(988, xeputil, strErrorWriteCfgCRC)
+			ok = ComPort.RobWriteEepromWord(988, crcbuf, strErrorWriteCfgCRC)
 			If (ok) Then
-				xeputil(0) = CByte((crc >> 8 And 255))
-				xeputil(1) = CByte(crc And 255)
-				ok = ComPort.RobWriteEepromWord(990, xeputil, strErrorWriteCfgCRC)
+				crcbuf(0) = CByte((crc >> 8 And 255))
+				crcbuf(1) = CByte(crc And 255)
+				ok = ComPort.RobWriteEepromWord(990, crcbuf, strErrorWriteCfgCRC)
 				If (ok) Then
 					If Melbevik_FeatureLevel > 0 Then
-						ok = ComPort.RobReadCRC(1, xeputil, strErrorReadCfgCRC)
+						ok = ComPort.RobReadCRC(1, crcbuf, strErrorReadCfgCRC)
 						If ok Then
-							If xeputil(0) = 1 Then
+							If crcbuf(0) = 1 Then
 								Dim ok2 As Boolean
 								ok2 = False
-								If crc = xeputil(1) * 256 + xeputil(2) Then
-									If crc = xeputil(3) * 256 + xeputil(4) Then
+								If crc = crcbuf(1) * 256 + crcbuf(2) Then
+									If crc = crcbuf(3) * 256 + crcbuf(4) Then
 										ok2 = True
 									End If
 								End If
 								If Not ok2 Then
-									Dim e As String() = New String() {strErrorConfigCRCWrong, vbLf, strCalculatedCRC, String.Format("{0:X4}", crc), vbLf, strMelbevikCalculatedCRC, String.Format("{0:X4}", xeputil(1) * 256 + xeputil(2)), vbLf, strMelbevikSavedCRC, String.Format("{0:X4}", xeputil(3) * 256 + xeputil(4))}
+									Dim e As String() = New String() {strErrorConfigCRCWrong, vbLf, strCalculatedCRC, String.Format("{0:X4}", crc), vbLf, strMelbevikCalculatedCRC, String.Format("{0:X4}", crcbuf(1) * 256 + crcbuf(2)), vbLf, strMelbevikSavedCRC, String.Format("{0:X4}", crcbuf(3) * 256 + crcbuf(4))}
 									MsgBox(String.Concat(e))
 								End If
 							Else
@@ -587,27 +587,27 @@ Partial Public Class Form1
 		Next 
 		
 		crc = crc And 65535
-		xeputil(0) = 67
-		xeputil(1) = 82
-		ok = ComPort.RobWriteEepromWord(984, xeputil, strErrorWritePosCRC)
+		crcbuf(0) = 67
+		crcbuf(1) = 82
+		ok = ComPort.RobWriteEepromWord(984, crcbuf, strErrorWritePosCRC)
 		If ok Then
-			xeputil(0) = CByte((crc >> 8 And 255))
-			xeputil(1) = CByte(crc And 255)
-			ok = ComPort.RobWriteEepromWord(986, xeputil, strErrorWritePosCRC)
+			crcbuf(0) = CByte((crc >> 8 And 255))
+			crcbuf(1) = CByte(crc And 255)
+			ok = ComPort.RobWriteEepromWord(986, crcbuf, strErrorWritePosCRC)
 			If ok Then
 				If Melbevik_FeatureLevel > 0 Then
-					ok = ComPort.RobReadCRC(0, xeputil, strErrorReadPosCRC)
+					ok = ComPort.RobReadCRC(0, crcbuf, strErrorReadPosCRC)
 					If ok Then
-						If xeputil(0) = 1 Then
+						If crcbuf(0) = 1 Then
 							Dim ok2 As Boolean
 							ok2 = False
-							If crc = xeputil(1) * 256 + xeputil(2) Then
-								If crc = xeputil(3) * 256 + xeputil(4) Then
+							If crc = crcbuf(1) * 256 + crcbuf(2) Then
+								If crc = crcbuf(3) * 256 + crcbuf(4) Then
 									ok2 = True
 								End If
 							End If
 							If Not ok2 Then
-								Dim e As String() = New String() {strErrorPositionCRCWrong, vbLf, strCalculatedCRC, String.Format("{0:X4}", crc), vbLf, strMelbevikCalculatedCRC, String.Format("{0:X4}", xeputil(1) * 256 + xeputil(2)), vbLf, strMelbevikSavedCRC, String.Format("{0:X4}", xeputil(3) * 256 + xeputil(4))}
+								Dim e As String() = New String() {strErrorPositionCRCWrong, vbLf, strCalculatedCRC, String.Format("{0:X4}", crc), vbLf, strMelbevikCalculatedCRC, String.Format("{0:X4}", crcbuf(1) * 256 + crcbuf(2)), vbLf, strMelbevikSavedCRC, String.Format("{0:X4}", crcbuf(3) * 256 + crcbuf(4))}
 								MsgBox(String.Concat(e))
 							End If
 						Else
@@ -630,7 +630,7 @@ Partial Public Class Form1
 	''' </summary>
 	Private Function verifylist() As Boolean
 		Dim data(60), dataold(60) As Byte
-		Dim i, quiet, crc As Integer
+		Dim i, cfgsize, crc As Integer
 		Dim ok As Boolean
 		Dim wahlvalue(1) As Integer
 		Dim delta As Integer
@@ -671,13 +671,13 @@ Partial Public Class Form1
 		dataold(32) = HgXScale And 255
 		dataold(33) = HgYScale And 255
 		If Melbevik_FeatureLevel < 3 Then
-			quiet = Rs232.CFG_Size
+			cfgsize = Rs232.CFG_Size
 		Else
-			quiet = Rs232.CFG_Size_FeatureLevel3
+			cfgsize = Rs232.CFG_Size_FeatureLevel3
 		End If
 		delta = 0
 		If Melbevik_FeatureLevel < 3 Then
-			ok = ComPort.RobGetCfg(data, quiet, strErrorReceiveConfig)
+			ok = ComPort.RobGetCfg(data, cfgsize, strErrorReceiveConfig)
 		Else
 			Dim datatemp(30) As Byte
 			ok = ComPort.RobGetExtCfg(datatemp, 0, strErrorReceiveConfig)
@@ -695,7 +695,7 @@ Partial Public Class Form1
 		End If
 		If ok Then
 			crc = 0
-			For i = 0 To quiet - 1
+			For i = 0 To cfgsize - 1
 				If data(i) <> dataold(i) Then
 					delta = delta + 1
 				End If

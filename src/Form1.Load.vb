@@ -264,15 +264,15 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim language_httpsetting As String
+        Dim language_setting As String
 
         ' Language
-        language_httpsetting = getsetting("Language")
-        If language_httpsetting IsNot Nothing Then
+        language_setting = getsetting("Language")
+        If language_setting IsNot Nothing Then
             ' Val returns 0 for non-numeric text, and 0 matches no Case in SetLanguage, so then no
             ' text is assigned at all. CByte throws OverflowException for values below 0 or above
             ' 255.
-            Language = CByte(Val(language_httpsetting))
+            Language = CByte(Val(language_setting))
         Else
             ' default
             Language = 1

@@ -17,12 +17,12 @@ Public Class HWConfig
 
 
     ''' <summary>
-    ''' The caller fills these fields before showing the form and reads HWAutomat and a back
-    ''' afterwards. Bits of a: 1 new arm, 2 laser, 4 auto-configuration.
+    ''' The caller fills these fields before showing the form and reads HWAutomat and HWCfg back
+    ''' afterwards. Bits of HWCfg: 1 new arm, 2 laser, 4 auto-configuration.
     ''' </summary>
     Public Language As Byte
     Public HWAutomat As Integer
-    Public a As Integer
+    Public HWCfg As Integer
     Public MaxAutomaten As Integer
     Public Automaten() As Form1.strucAutomat
     Public Mode As Integer
@@ -40,19 +40,19 @@ Public Class HWConfig
     Private Sub btSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSave.Click
         ' Load always selects an entry, falling back to index 0 when the type is unknown.
         HWAutomat = Automaten(cbxAutomat.SelectedIndex).HgAutomat
-        ' a is rebuilt from the checkboxes alone; new arm plus auto-configuration gives 1 Or 4 =
-        ' 5.
-        a = 0
+        ' HWCfg is rebuilt from the checkboxes alone; new arm plus auto-configuration gives
+        ' 1 Or 4 = 5.
+        HWCfg = 0
         If (cbNewArm.Checked = True) Then
-            a = a Or 1
+            HWCfg = HWCfg Or 1
         End If
         If (cbLaser.Checked = True) Then
-            a = a Or 2
+            HWCfg = HWCfg Or 2
         End If
         If (cbAutoConfig.Checked = True) Then
-            a = a Or 4
+            HWCfg = HWCfg Or 4
         End If
-        ' HWAutomat and a are already overwritten here, so the caller must check DialogResult
+        ' HWAutomat and HWCfg are already overwritten here, so the caller must check DialogResult
         ' before using them.
         If MsgBox(strQueryWriteHWConfig, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
             DialogResult = Windows.Forms.DialogResult.OK
@@ -85,9 +85,9 @@ Public Class HWConfig
         Next
         ' The unknown ID is shown as at least two hex digits, e.g. 10 as "0A".
         If j > -1 Then cbxAutomat.SelectedIndex = j Else MsgBox(strAutomatUnknown + String.Format("{0:X2}", HWAutomat)) : cbxAutomat.SelectedIndex = 0
-        If (a And 1) Then cbNewArm.Checked = True Else cbNewArm.Checked = False
-        If (a And 2) Then cbLaser.Checked = True Else cbLaser.Checked = False
-        If (a And 4) Then cbAutoConfig.Checked = True Else cbAutoConfig.Checked = False
+        If (HWCfg And 1) Then cbNewArm.Checked = True Else cbNewArm.Checked = False
+        If (HWCfg And 2) Then cbLaser.Checked = True Else cbLaser.Checked = False
+        If (HWCfg And 4) Then cbAutoConfig.Checked = True Else cbAutoConfig.Checked = False
         ' Only Mode 1 lets the options be edited or reset; saving stays possible.
         If Mode = 1 Then
             gbHWConfig.Enabled = True

@@ -110,7 +110,7 @@ Public Class Rs232
     Private uDCB As DCB
     Private uCtm As COMMTIMEOUTS
     ''' <summary>
-    ''' Set by the wait loops and ReadMaster_new, which end only when something else brings it to
+    ''' Set by the wait loops and ReadMaster, which end only when something else brings it to
     ''' zero.
     ''' </summary>
     Public TimerVal As Integer
@@ -261,7 +261,7 @@ Public Class Rs232
                 uCtm.ReadIntervalTimeout = 0
                 uCtm.ReadTotalTimeoutMultiplier = 0
                 ' With only a 1 ms total read constant, each ReadFile returns after about 1 ms
-                ' with whatever has arrived, often nothing. ReadMaster_new depends on this to poll
+                ' with whatever has arrived, often nothing. ReadMaster depends on this to poll
                 ' byte by byte. Zero write timeouts leave writes without a time limit.
                 uCtm.ReadTotalTimeoutConstant = 1
                 uCtm.WriteTotalTimeoutMultiplier = 0
@@ -425,7 +425,7 @@ Public Class Rs232
     ''' after each byte the limit restarts at comtimeout, so a reply that stalls midway ends early.
     ''' The result is the count read, which can be less than mlen. buf must hold mlen bytes.
     ''' </summary>
-    Public Function ReadMaster_new(ByRef buf As Byte(), ByVal mlen As Integer) As Integer
+    Public Function ReadMaster(ByRef buf As Byte(), ByVal mlen As Integer) As Integer
         Dim tb(0) As Byte
         Dim bc As Integer
         Dim c As Integer
@@ -482,7 +482,7 @@ Public Class Rs232
         Try
             sw = ""
             WriteMaster(b, True)
-            bl = ReadMaster_new(cmdbuf, 18)
+            bl = ReadMaster(cmdbuf, 18)
             For i As Integer = 0 To bl - 2
                 sw = sw + ChrW(cmdbuf(i))
             Next
@@ -505,7 +505,7 @@ Public Class Rs232
         res = 0
         Try
             WriteMaster(b, True)
-            bl = ReadMaster_new(cmdbuf, 3)
+            bl = ReadMaster(cmdbuf, 3)
             If bl = 3 Then
                 If TestChkSum(cmdbuf, 3) Then
                     ' The first reply byte is the high byte: {&H01, &H2C} gives 300. A result of 0
@@ -532,7 +532,7 @@ Public Class Rs232
         RobHWVersion = False
         Try
             WriteMaster(b, True)
-            bl = ReadMaster_new(buf, 9)
+            bl = ReadMaster(buf, 9)
             If bl = 9 Then
                 If TestChkSum(buf, 9) Then
                     RobHWVersion = True
@@ -559,7 +559,7 @@ Public Class Rs232
             b(3 + i) = args(i)
         Next
         WriteMaster(b, True)
-        bl = ReadMaster_new(cmdbuf, 1)
+        bl = ReadMaster(cmdbuf, 1)
         If bl = 1 Then
             If cmdbuf(0) = 0 Then
                 RobDebugArgs = True
@@ -577,7 +577,7 @@ Public Class Rs232
         ' Only command 0 has its reply read. Any other command returns -1 even if the device
         ' acted, and its reply stays queued until the next purging WriteMaster.
         If comand = 0 Then
-            bl = ReadMaster_new(cmdbuf, 4)
+            bl = ReadMaster(cmdbuf, 4)
             If bl = 4 Then
                 If cmdbuf(2) = 10 Then
                     If TestChkSum(cmdbuf, 4) Then
@@ -599,7 +599,7 @@ Public Class Rs232
 
         endcode = False
         WriteMaster(b, True)
-        bl = ReadMaster_new(buf, 17)
+        bl = ReadMaster(buf, 17)
         If bl = 17 Then
             If TestChkSum(buf, 17) Then
                 rc = True
@@ -644,7 +644,7 @@ Public Class Rs232
         ' An ACK goes out right after the poll command, before the reply is read.
         WriteAck()
 
-        bl = ReadMaster_new(buf, 11)
+        bl = ReadMaster(buf, 11)
         If bl = 11 Then
             If TestChkSum(buf, 11) Then
                 rc = True
@@ -661,7 +661,7 @@ Public Class Rs232
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_MOVE, selection}
 
         WriteMaster(b, True)
-        bl = ReadMaster_new(buf, 7)
+        bl = ReadMaster(buf, 7)
         If bl = 7 Then
             If TestChkSum(buf, 7) Then
                 rc = True
@@ -678,7 +678,7 @@ Public Class Rs232
 
         WriteMaster(b, True)
 
-        bl = ReadMaster_new(buf, 7)
+        bl = ReadMaster(buf, 7)
         If bl = 7 Then
             If TestChkSum(buf, 7) Then
                 rc = True
@@ -695,7 +695,7 @@ Public Class Rs232
         Dim rc As Boolean = False
 
         WriteMaster(b, True)
-        bl = ReadMaster_new(cmdbuf, 1)
+        bl = ReadMaster(cmdbuf, 1)
         If bl = 1 Then
             If cmdbuf(0) = 0 Then
                 rc = True
@@ -712,7 +712,7 @@ Public Class Rs232
         Dim rc As Boolean = False
 
         WriteMaster(b, True)
-        bl = ReadMaster_new(cmdbuf, 1)
+        bl = ReadMaster(cmdbuf, 1)
         If bl = 1 Then
             If cmdbuf(0) = 0 Then
                 rc = True
@@ -778,7 +778,7 @@ Public Class Rs232
             End If
 
             WriteMaster(b, True)
-            bl = ReadMaster_new(cmdbuf, 7)
+            bl = ReadMaster(cmdbuf, 7)
             If bl = 7 Then
                 If (TestChkSum(cmdbuf, 7) And cmdbuf(0) = MDBCMD_LEARN) And cmdbuf(1) = sel Then
                     If xp = cmdbuf(5) + cmdbuf(4) * 256 Then
@@ -831,7 +831,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(cmdbuf, HWCFG_Size + 1)
+            bl = ReadMaster(cmdbuf, HWCFG_Size + 1)
             ' Only the length and checksum of the 17-byte reply are checked; its content is not
             ' compared with what was sent.
             If bl = HWCFG_Size + 1 Then
@@ -873,7 +873,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(buf, HWCFG_Size + 1)
+            bl = ReadMaster(buf, HWCFG_Size + 1)
             If bl = HWCFG_Size + 1 Then
                 If TestChkSum(buf, HWCFG_Size + 1) Then
                     rc = True
@@ -913,7 +913,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(cmdbuf, 2)
+            bl = ReadMaster(cmdbuf, 2)
             If bl = 2 Then
                 If TestChkSum(cmdbuf, 2) Then
                     ' A valid two-byte reply ends the retries with result 0 even when the device
@@ -966,7 +966,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(cmdbuf, size + 1)
+            bl = ReadMaster(cmdbuf, size + 1)
             If bl = size + 1 Then
                 If TestChkSum(cmdbuf, size + 1) Then
                     result = 0
@@ -1022,7 +1022,7 @@ Public Class Rs232
                 WaitForRetry()
             End If
             WriteMaster(b, True)
-            bl = ReadMaster_new(cmdbuf, 2)
+            bl = ReadMaster(cmdbuf, 2)
             If bl = 2 Then
                 If TestChkSum(cmdbuf, 2) Then
                     result = cmdbuf(0)
@@ -1055,7 +1055,7 @@ Public Class Rs232
             WriteMaster(b, True)
 
             ' buf must hold size + 1 bytes.
-            bl = ReadMaster_new(buf, size + 1)
+            bl = ReadMaster(buf, size + 1)
             If bl = size + 1 Then
                 If TestChkSum(buf, size + 1) Then
                     rc = True
@@ -1096,7 +1096,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(buf, CFG_Data_FeatureLevel3 + 1)
+            bl = ReadMaster(buf, CFG_Data_FeatureLevel3 + 1)
             If bl = CFG_Data_FeatureLevel3 + 1 Then
                 If TestChkSum(buf, CFG_Data_FeatureLevel3 + 1) Then
                     rc = True
@@ -1138,7 +1138,7 @@ Public Class Rs232
                 WaitForRetry()
             End If
             WriteMaster(b, True)
-            bl = ReadMaster_new(buf, 4)
+            bl = ReadMaster(buf, 4)
             If bl = 4 Then
                 If TestChkSum(buf, 4) Then
                     rc = True
@@ -1177,7 +1177,7 @@ Public Class Rs232
         WriteMaster(buf, True)
         If readco > 0 Then
 
-            bl = ReadMaster_new(obuf, readco + 1)
+            bl = ReadMaster(obuf, readco + 1)
             If bl = readco + 1 Then
                 If TestChkSum(obuf, readco + 1) Then
                     rc = True
@@ -1206,7 +1206,7 @@ Public Class Rs232
                 WaitForRetry()
             End If
             WriteMaster(b, True)
-            bl = ReadMaster_new(buf, 5)
+            bl = ReadMaster(buf, 5)
             If bl = 5 Then
                 If TestChkSum(buf, 5) Then
                     rc = True
@@ -1249,7 +1249,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
             ' The reply is read into buf, overwriting the data byte passed in.
-            bl = ReadMaster_new(buf, 4)
+            bl = ReadMaster(buf, 4)
             If bl = 4 Then
                 If TestChkSum(buf, 4) Then
                     rc = True
@@ -1294,7 +1294,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(buf, 5)
+            bl = ReadMaster(buf, 5)
             If bl = 5 Then
                 If TestChkSum(buf, 5) Then
                     rc = True
@@ -1335,7 +1335,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(buf, 1)
+            bl = ReadMaster(buf, 1)
             If bl = 1 Then
                 ' With length 1 TestChkSum always passes, so any single reply byte counts as
                 ' success.
@@ -1378,7 +1378,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(buf, 3)
+            bl = ReadMaster(buf, 3)
             If bl = 3 Then
                 If TestChkSum(buf, 3) Then
                     rc = True
@@ -1420,7 +1420,7 @@ Public Class Rs232
             End If
             WriteMaster(b, True)
 
-            bl = ReadMaster_new(buf, 6)
+            bl = ReadMaster(buf, 6)
             If bl = 6 Then
                 If TestChkSum(buf, 6) Then
                     rc = True
@@ -1462,7 +1462,7 @@ Public Class Rs232
                 WaitForRetry()
             End If
             WriteMaster(b, True)
-            bl = ReadMaster_new(cmdbuf, 7)
+            bl = ReadMaster(cmdbuf, 7)
             If bl = 7 Then
                 If TestChkSum(cmdbuf, 7) And cmdbuf(0) = MDBCMD_GET And cmdbuf(1) = sel Then
                     ' The reply has RobLearn's echo layout: bytes 2-3 are Y and bytes 4-5 are X,

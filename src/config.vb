@@ -70,7 +70,7 @@ Public Class Config
     ''' Returns True when the pair is rejected: type code 1, 2 or 3 above height 99. When unit is
     ''' nonzero the position is first converted to heights, so 99 is compared in heights.
     ''' </summary>
-    Private Function mytest(ByVal HgPos As Integer, ByVal unit As Byte, ByVal ft As Byte) As Boolean
+    Private Function positiontype_invalid(ByVal HgPos As Integer, ByVal unit As Byte, ByVal ft As Byte) As Boolean
         If unit <> 0 Then HgPos = MM2HG(HgPos)
         If (HgPos > 99) And ((ft = 1 Or ft = 2 Or ft = 3)) Then
             Return True
@@ -560,9 +560,9 @@ Public Class Config
         Next i
 
         For i = 0 To 7
-            ' mytest is True when a type 1 to 3 sits above height 99; in mode 1 that shelf's type
-            ' is reset to 0.
-            If mytest(HgPosition(i), HgConfig And &H1, HgFachType(i)) Then
+            ' positiontype_invalid is True when a type 1 to 3 sits above height 99; in mode 1
+            ' that shelf's type is reset to 0.
+            If positiontype_invalid(HgPosition(i), HgConfig And &H1, HgFachType(i)) Then
                 Result = Result Or CFG_ERROR_POSITIONTYPE
                 If (mode = 1) Then
                     HgFachType(i) = 0
@@ -688,7 +688,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene1.Text.Trim, cbxEbene1.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(0)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(0)) Then
             e.Cancel = True
         Else ' ok
             ' Setting SelectedIndex raises SelectedIndexChanged, which writes HgPosition(0).
@@ -704,7 +704,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene2.Text.Trim, cbxEbene2.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(1)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(1)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene2.SelectedIndex Then cbxEbene2.SelectedIndex = Result
@@ -719,7 +719,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene3.Text.Trim, cbxEbene3.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(2)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(2)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene3.SelectedIndex Then cbxEbene3.SelectedIndex = Result
@@ -734,7 +734,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene4.Text.Trim, cbxEbene4.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(3)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(3)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene4.SelectedIndex Then cbxEbene4.SelectedIndex = Result
@@ -749,7 +749,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene5.Text.Trim, cbxEbene5.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(4)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(4)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene5.SelectedIndex Then cbxEbene5.SelectedIndex = Result
@@ -764,7 +764,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene6.Text.Trim, cbxEbene6.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(5)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(5)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene6.SelectedIndex Then cbxEbene6.SelectedIndex = Result
@@ -779,7 +779,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene7.Text.Trim, cbxEbene7.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(6)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(6)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene7.SelectedIndex Then cbxEbene7.SelectedIndex = Result
@@ -794,7 +794,7 @@ Public Class Config
         Dim Result As Integer = ebene_validate(cbxEbene8.Text.Trim, cbxEbene8.Items.Count, HgConfig And &H1)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(Result, HgConfig And &H1, HgFachType(7)) Then
+        ElseIf positiontype_invalid(Result, HgConfig And &H1, HgFachType(7)) Then
             e.Cancel = True
         Else ' ok
             If Result <> cbxEbene8.SelectedIndex Then cbxEbene8.SelectedIndex = Result
@@ -1049,7 +1049,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp1.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(0), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(0), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp1.SelectedIndex Then cbxTyp1.SelectedIndex = Result
@@ -1073,7 +1073,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp2.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(1), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(1), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp2.SelectedIndex Then cbxTyp2.SelectedIndex = Result
@@ -1088,7 +1088,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp3.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(2), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(2), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp3.SelectedIndex Then cbxTyp3.SelectedIndex = Result
@@ -1103,7 +1103,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp4.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(3), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(3), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp4.SelectedIndex Then cbxTyp4.SelectedIndex = Result
@@ -1118,7 +1118,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp5.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(4), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(4), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp5.SelectedIndex Then cbxTyp5.SelectedIndex = Result
@@ -1133,7 +1133,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp6.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(5), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(5), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp6.SelectedIndex Then cbxTyp6.SelectedIndex = Result
@@ -1148,7 +1148,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp7.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(6), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(6), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp7.SelectedIndex Then cbxTyp7.SelectedIndex = Result
@@ -1163,7 +1163,7 @@ Public Class Config
         Dim Result As Integer = typ_validate(cbxTyp8.Text.Trim, Automaten(Automat).FachTypes)
         If Result = -1 Then ' invalid data
             e.Cancel = True
-        ElseIf mytest(HgPosition(7), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
+        ElseIf positiontype_invalid(HgPosition(7), HgConfig And &H1, Automaten(Automat).FachTypes(Result)) Then
             e.Cancel = True
         Else
             If Result <> cbxTyp8.SelectedIndex Then cbxTyp8.SelectedIndex = Result
