@@ -54,17 +54,15 @@ Partial Public Class Fehler
     End Sub
 
     Private Sub btReadErrorWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btReadErrorWarn.Click
-        Dim dummy As Short
         Dim recbuf(32) As Byte
         Dim i As Integer
-        Dim c, adr As Integer
+        Dim adr As Integer
         Dim label As String
         Dim color As System.Drawing.Color
         Dim pstate As ProgressState
         Dim ewnum, ewsel, ewword As Integer
         Dim rowformat As String
 
-        c = &HDBBD
         pstate = New ProgressState
 
         Try
@@ -117,8 +115,7 @@ Partial Public Class Fehler
                                 rtbFehler.Enabled = True
                                 Exit Sub
                             End If
-                            dummy = adr
-                            If cp.RobReadEepromWord(dummy, recbuf, strErrorReceive) Then
+                            If cp.RobReadEepromWord(adr, recbuf, strErrorReceive) Then
                                 ' Byte 2 is the error number and byte 3 the selector. For example
                                 ' 0x12 and 0x00 give ewword 0x1200, printed as " 12  00".
                                 ewword = recbuf(2) * 256 + recbuf(3)
@@ -251,9 +248,7 @@ Partial Public Class Fehler
     Private Sub btEraseErrorWarn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btEraseErrorWarn.Click
         Dim dummy As Short
         Dim recbuf(32) As Byte
-        Dim pstate As ProgressState
 
-        pstate = New ProgressState
         If Not cp Is Nothing Then
             ' The display is cleared before the erase command is sent, whatever its result.
             rtbFehler.Clear()

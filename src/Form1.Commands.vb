@@ -366,7 +366,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub myform_info()
-        Dim infoDlg As New Info
+        Dim infoDlg As Info
         infoDlg = New Info
         infoDlg.version = VellanoVersion
         infoDlg.subversion = VellanoSubVersion
@@ -598,7 +598,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AdjustXYOffsets()
-        Dim ao As New AdjustOffsets
+        Dim ao As AdjustOffsets
         ao = New AdjustOffsets
 
         ao.Language = Language
@@ -626,7 +626,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AdjustXYScale()
-        Dim ao As New AdjustOffsets
+        Dim ao As AdjustOffsets
         ao = New AdjustOffsets
 
         ao.Language = Language
@@ -1075,7 +1075,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AdjustXYOffsets_Ausgabe()
-        Dim ao As New AdjustOffsets
+        Dim ao As AdjustOffsets
         ao = New AdjustOffsets
 
         ao.Language = Language
@@ -1349,7 +1349,6 @@ Partial Public Class Form1
                 ' hex. ans holds 33 bytes, so oup must not exceed 33.
                 If ExpertList(num).oup <> -1 Then
                     Dim aus As Ausgabe
-                    aus = New Ausgabe
                     aus = New Ausgabe
 
                     aus.title = ExpertList(num).text

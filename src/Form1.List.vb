@@ -148,7 +148,6 @@ Partial Public Class Form1
 		
 		Dim MyProgress As ProgressState
 		counter = 0
-		MyProgress = New ProgressState
 		Me.Text = "Vellano    :    "
 		
 		Flag_Config = False
@@ -417,7 +416,6 @@ Partial Public Class Form1
 		
 		counter = 0
 		myProgress = New ProgressState
-		myProgress = New ProgressState
 		myProgress.Language = Language
 		myProgress.SetUp(strSendList, 90)
 		System.Windows.Forms.Application.DoEvents()
@@ -641,7 +639,6 @@ Partial Public Class Form1
 		delta = 0
 		Dim myProgress As ProgressState
 		
-		myProgress = New ProgressState
 		myProgress = New ProgressState
 		myProgress.Language = Language
 		myProgress.SetUp(strVerifyList, 90)

@@ -227,7 +227,7 @@ Public Class HardwareTest
     End Sub
 
     Private Sub btStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btStop.Click
-        If cp Is Nothing = False Then
+        If cp IsNot Nothing Then
             cp.RobHWTStop()
         End If
     End Sub
@@ -261,7 +261,7 @@ Public Class HardwareTest
     End Sub
 
     Private Sub btTrace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTrace.Click
-        If cp Is Nothing = False Then
+        If cp IsNot Nothing Then
             cp.PurgeBuffer(Rs232.PURGE_RXCLEAR)
             rtbResult.Text = ""
             TraceFlag = True
@@ -401,7 +401,6 @@ Public Class HardwareTest
     Function dovend(ByVal selection As Byte, ByRef err As Byte) As Integer
         Dim newstate, ret As Integer
         Dim curstate As Byte = 0
-        Dim buf(15) As Byte
         Dim result As Integer = -1
 
         ' Flags are reset so that flags left from the previous selection cannot end this vend
@@ -532,7 +531,7 @@ Public Class HardwareTest
     End Sub
 
     Private Sub btReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btReset.Click
-        If cp Is Nothing = False Then
+        If cp IsNot Nothing Then
             cp.RobReset()
         End If
     End Sub

@@ -15,7 +15,6 @@ Public Class Inputs
     ''' </summary>
     Dim lbl(15) As Label
     Dim lbs(15) As Label
-    Dim ti2 As Integer
     Dim TextInputs(15) As String
 
     ''' <summary>

@@ -248,15 +248,14 @@ Public Class Rs232
             Close()
             hCOMM = CreateFile("\\.\COM" + port.ToString, GENERIC_READ Or GENERIC_WRITE, 0, 0, OPEN_EXISTING, 0, 0)
             If hCOMM <> INVALID_HANDLE_VALUE Then
-                Dim a As Integer
-                a = GetCommState(hCOMM, uDCB)
+                GetCommState(hCOMM, uDCB)
                 uDCB.BaudRate = 9600
                 uDCB.ByteSize = 8
                 ' Space parity is the resting state for data bytes. WriteMaster switches to mark
                 ' only for the first byte of each frame.
                 uDCB.Parity = SPACEPARITY
                 uDCB.StopBits = ONESTOPBIT
-                a = SetCommState(hCOMM, uDCB)
+                SetCommState(hCOMM, uDCB)
 
                 uCtm.ReadIntervalTimeout = 0
                 uCtm.ReadTotalTimeoutMultiplier = 0
@@ -282,23 +281,20 @@ Public Class Rs232
     ''' </summary>
     Public Function Read(ByRef buf As Byte(), ByVal Bytes2Read As Integer) As Integer
         Dim BytesRead As Integer
-        Dim a As Integer
-        a = ReadFile(hCOMM, buf, Bytes2Read, BytesRead, 0)
+        ReadFile(hCOMM, buf, Bytes2Read, BytesRead, 0)
         Read = BytesRead
 
     End Function
 
     Public Function Write(ByRef buf As Byte(), ByVal Bytes2Write As Integer) As Integer
         Dim BytesWritten As Integer
-        Dim a As Integer
-        a = WriteFile(hCOMM, buf, Bytes2Write, BytesWritten, 0)
+        WriteFile(hCOMM, buf, Bytes2Write, BytesWritten, 0)
         Write = BytesWritten
 
     End Function
 
     Public Sub PurgeBuffer(ByVal flags As Integer)
-        Dim a As Integer
-        a = PurgeComm(hCOMM, flags)
+        PurgeComm(hCOMM, flags)
 
     End Sub
 
@@ -307,9 +303,8 @@ Public Class Rs232
     ''' settings are kept.
     ''' </summary>
     Public Sub Parity(ByVal flags As Byte)
-        Dim a As Integer
         uDCB.Parity = flags
-        a = SetCommState(hCOMM, uDCB)
+        SetCommState(hCOMM, uDCB)
     End Sub
 
     Public Sub Close()
@@ -392,11 +387,10 @@ Public Class Rs232
     End Function
 
     Public Sub WriteAck()
-        Dim ret As Integer
         Dim buf(0) As Byte
 
         buf(0) = MDB_ACK
-        ret = Write(buf, 1)
+        Write(buf, 1)
     End Sub
 
     ''' <summary>
@@ -594,10 +588,8 @@ Public Class Rs232
     Public Function RobDebugResult(ByRef buf As Byte()) As Boolean
         Dim bl As Integer
         Dim rc As Boolean = False
-        Dim endcode As Boolean = False
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, 254, 255, 0}
 
-        endcode = False
         WriteMaster(b, True)
         bl = ReadMaster(buf, 17)
         If bl = 17 Then
@@ -636,10 +628,8 @@ Public Class Rs232
     Public Function RobPoll(ByRef buf As Byte()) As Boolean
         Dim bl As Integer
         Dim rc As Boolean = False
-        Dim endcode As Boolean = False
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_POLL}
 
-        endcode = False
         WriteMaster(b, True)
         ' An ACK goes out right after the poll command, before the reply is read.
         WriteAck()
@@ -860,7 +850,6 @@ Public Class Rs232
     End Function
 
     Public Function RobGetHWCfg(ByRef buf As Byte(), ByVal strError As String) As Boolean
-        Dim cp As Byte = 0
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_GETHWCFG}
         Dim bl As Integer
         Dim rc As Boolean = False
@@ -1192,7 +1181,6 @@ Public Class Rs232
     End Function
 
     Public Function RobReadEepromWord(ByVal adr As Short, ByRef buf As Byte(), ByVal strError As String) As Boolean
-        Dim cp As Byte = 0
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_READEEPROMWORD, 0, 0}
         Dim bl As Integer
         Dim rc As Boolean = False
@@ -1233,7 +1221,6 @@ Public Class Rs232
     End Function
 
     Public Function RobWriteEepromByte(ByVal adr As Short, ByRef buf As Byte(), ByVal strError As String) As Boolean
-        Dim cp As Byte = 0
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_WRITEEEPROMBYTE, 0, 0, 0}
         Dim bl As Integer
         Dim rc As Boolean = False
@@ -1322,7 +1309,6 @@ Public Class Rs232
     End Function
 
     Public Function RobEraseEWList(ByVal adr As Short, ByRef buf As Byte(), ByVal strError As String) As Boolean
-        Dim cp As Byte = 0
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_ERASEEWLIST}
         Dim bl As Integer
         Dim rc As Boolean = False
@@ -1365,7 +1351,6 @@ Public Class Rs232
     End Function
 
     Public Function RobReadEWPo(ByRef buf As Byte(), ByVal strError As String) As Boolean
-        Dim cp As Byte = 0
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_READEWPO}
         Dim bl As Integer
         Dim rc As Boolean = False
@@ -1407,7 +1392,6 @@ Public Class Rs232
     End Function
 
     Public Function RobReadCRC(ByVal area As Byte, ByRef buf As Byte(), ByVal strError As String) As Boolean
-        Dim cp As Byte = 0
         Dim b() As Byte = {MDBADR_ROBL, MDBADR_ROBH, MDBCMD_CRC, area}
         Dim bl As Integer
         Dim rc As Boolean = False

@@ -505,8 +505,6 @@ Public Class Config
         cbxEbene4.Items.Clear()
         cbxEbene5.Items.Clear()
         cbxEbene6.Items.Clear()
-        cbxEbene5.Items.Clear()
-        cbxEbene6.Items.Clear()
         cbxEbene7.Items.Clear()
         cbxEbene8.Items.Clear()
         cbxEbene1.Items.Add("---")
@@ -628,8 +626,6 @@ Public Class Config
             cbxTyp8.Items.Add(strFachTypes(Automaten(Automat).FachTypes(i)))
         Next i
         ' test for default types index
-        i = IndexFachType(HgFachType(0)) ' i = index value
-        i = Automaten(Automat).FachTypes(IndexFachType(HgFachType(0)))
         cbxTyp1.SelectedIndex = IndexFachType(HgFachType(0))
         cbxTyp2.SelectedIndex = IndexFachType(HgFachType(1))
         cbxTyp3.SelectedIndex = IndexFachType(HgFachType(2))
